@@ -1,0 +1,59 @@
+Option Strict Off
+Option Explicit On
+Imports Microsoft.Win32
+
+Module modOpenFile
+
+    Public Sub MakeFileOpen(ByVal strFile As String)
+
+        If strFile = "" Then Exit Sub
+        If InStr(strFile, """") > 0 Then Exit Sub
+
+        Dim lngPosition As Integer = InStrRev(strFile, ".")
+
+        Dim strExtension As String
+        Dim rkeyClasses As RegistryKey
+        Dim rkeyFiletype As RegistryKey
+        Dim rkeyCommand As RegistryKey
+
+        Dim strFiletype As String
+        Dim strCommand As String
+
+        Try
+            strExtension = Mid(strFile, lngPosition)
+        Catch
+            Exit Sub
+        End Try
+
+        rkeyClasses = Registry.ClassesRoot
+        Try
+            rkeyFiletype = rkeyClasses.OpenSubKey(strExtension)
+            strFiletype = rkeyFiletype.GetValue(Nothing)
+            rkeyFiletype.Close()
+        Catch
+            Exit Sub
+        End Try
+
+        Try
+            rkeyCommand = rkeyClasses.OpenSubKey(strFiletype & "\shell\open\command")
+            strCommand = rkeyCommand.GetValue(Nothing)
+            rkeyCommand.Close()
+        Catch
+            Exit Sub
+        End Try
+
+        lngPosition = InStr(1, strCommand, "%1")
+
+        If lngPosition > 0 Then
+            strCommand = strCommand.Substring(0, lngPosition - 1)
+            strCommand = Replace(strCommand, """", "")
+            strCommand = """" & Trim(strCommand) & """ "
+        End If
+
+        strCommand = strCommand & " """ & strFile & """"
+
+        Shell(strCommand, AppWinStyle.NormalFocus, False)
+
+    End Sub
+
+End Module
