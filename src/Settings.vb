@@ -1,9 +1,7 @@
 Imports System
 Imports System.Xml.Serialization
 
-<System.Runtime.InteropServices.Guid("BFE852CB-EC87-4B67-AD4A-213D8A25C50F"), _
- System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None), _
- Microsoft.VisualBasic.ComClass("BFE852CB-EC87-4B67-AD4A-213D8A25C50F", "4CBC86FE-FB0B-47EF-ADE5-7EDD8FD80B83", "DE095353-B42B-433C-9A74-8713DC6B8A3B")> _
+<Microsoft.VisualBasic.ComClass("BFE852CB-EC87-4B67-AD4A-213D8A25C50F", "4CBC86FE-FB0B-47EF-ADE5-7EDD8FD80B83", "DE095353-B42B-433C-9A74-8713DC6B8A3B")> _
 Public Class Settings
 
   ''' <summary>

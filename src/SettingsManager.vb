@@ -2,9 +2,7 @@ Imports System
 Imports System.Xml.Serialization
 Imports System.IO
 
-<System.Runtime.InteropServices.Guid("6FD6B8D1-87E8-4A1B-ABE9-20984CF41C11"), _
- System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None), _
- Microsoft.VisualBasic.ComClass("6FD6B8D1-87E8-4A1B-ABE9-20984CF41C11", "2454F7C6-C5A8-4AB2-AB5F-6C6D01815337", "00542DC3-7670-4E77-B0A5-08B9582A13F9")> _
+<Microsoft.VisualBasic.ComClass("6FD6B8D1-87E8-4A1B-ABE9-20984CF41C11", "2454F7C6-C5A8-4AB2-AB5F-6C6D01815337", "00542DC3-7670-4E77-B0A5-08B9582A13F9")> _
 Public Class SettingsManager
 
   Public Const ClassId As String = "6FD6B8D1-87E8-4A1B-ABE9-20984CF41C11"

@@ -244,7 +244,7 @@ Public Class frmPruefbuchZListe
         If strID <> "" Then
             For Each frmact As System.Windows.Forms.Form In Application.OpenForms
                 If frmact.Name = "frmPruefbuchZEingabe" Then
-                    Dim frmEingabe As QuadeRex.frmPruefbuchZEingabe
+                    Dim frmEingabe As Global.QuadeRex.frmPruefbuchZEingabe
                     frmEingabe = frmact
 
                     If frmEingabe.aktSTRIDPruefbuchZ = strID Then
@@ -259,9 +259,9 @@ Public Class frmPruefbuchZListe
             Next
         End If
 
-        Dim frm As QuadeRex.frmPruefbuchZEingabe
+        Dim frm As Global.QuadeRex.frmPruefbuchZEingabe
 
-        frm = New QuadeRex.frmPruefbuchZEingabe()
+        frm = New Global.QuadeRex.frmPruefbuchZEingabe()
 
         If strID <> "" Then
             ' Art 2 edits the entry with the given ID; Art 1 creates a new one.
