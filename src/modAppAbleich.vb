@@ -239,4 +239,91 @@ Module modAppAbleich
 
     End Sub
 
+    ''' <summary>
+    ''' Wie MakeAppDetailVergleichMitDatei, für Tabellen ohne Datei (kein md5FGD, kein Download): jede
+    ''' Abweichung in einer Spalte übernimmt die Serverzeile und kennzeichnet sie als geändert, fehlende
+    ''' Zeilen werden als neu angefügt.
+    ''' </summary>
+    Public Sub MakeDetailVergleichOhneDatei(ByRef dsServer As DataSet, ByRef dsClient As DataSet, ByRef bolAenderungen As Boolean, _
+                                   ByVal strTable As String, ByVal strID As String, ByVal datStichdatum As DateTime)
+        Dim colData As DataColumn
+        Dim rowClientServer As DataRow()
+        Dim rowClient As DataRow
+        Dim rowServer As DataRow
+        Dim bolAenderung As Boolean
+        For Each rowServer In dsServer.Tables(strTable).Rows
+            rowClientServer = dsClient.Tables(strTable).Select(strID & " = '" & rowServer(strID) & "'")
+            If rowClientServer.GetLength(0) > 0 Then
+                rowClient = rowClientServer(0)
+                bolAenderung = False
+                rowClient.BeginEdit()
+                rowServer.BeginEdit()
+                For Each colData In dsServer.Tables(strTable).Columns
+                    'DBNull bei Boolean = False, bei String = "" auf beiden Seiten
+                    If colData.DataType.ToString = "System.Boolean" Then
+                        If IsDBNull(rowClient(colData.ColumnName)) Then rowClient(colData.ColumnName) = False
+                        If IsDBNull(rowServer(colData.ColumnName)) Then rowServer(colData.ColumnName) = False
+                    End If
+                    If colData.DataType.ToString = "System.String" Then
+                        If IsDBNull(rowClient(colData.ColumnName)) Then rowClient(colData.ColumnName) = ""
+                        If IsDBNull(rowServer(colData.ColumnName)) Then rowServer(colData.ColumnName) = ""
+                    End If
+                    If IsDBNull(rowClient(colData.ColumnName)) Xor IsDBNull(rowServer(colData.ColumnName)) Then
+                        bolAenderung = True
+                    ElseIf Not IsDBNull(rowServer(colData.ColumnName)) Then
+                        If rowClient(colData.ColumnName) <> rowServer(colData.ColumnName) Then bolAenderung = True
+                    End If
+                Next
+                rowServer.EndEdit()
+                If bolAenderung Then
+                    For Each colData In dsServer.Tables(strTable).Columns
+                        rowClient(colData.ColumnName) = rowServer(colData.ColumnName)
+                    Next
+                    rowClient("upAenderung") = True
+                    rowClient("upNeu") = False
+                    rowClient("upDownload") = False
+                    rowClient("upDelete") = False
+                    bolAenderungen = True
+                End If
+                rowClient.EndEdit()
+            Else
+                rowClient = dsClient.Tables(strTable).NewRow
+                rowClient.BeginEdit()
+                For Each colData In dsServer.Tables(strTable).Columns
+                    rowClient(colData.ColumnName) = rowServer(colData.ColumnName)
+                Next
+                rowClient("upAenderung") = True
+                rowClient("upNeu") = True
+                rowClient("upDownload") = False
+                rowClient("upDelete") = False
+                rowClient.EndEdit()
+                dsClient.Tables(strTable).Rows.Add(rowClient)
+                bolAenderungen = True
+            End If
+        Next
+        dsClient.Tables(strTable).AcceptChanges()
+
+    End Sub
+
+    ''' <summary>
+    ''' Client-Zeilen, deren ID der Server nicht mehr liefert, werden zum Löschen gekennzeichnet.
+    ''' </summary>
+    Public Sub MakeDetailVergleichDelete(ByRef dsServer As DataSet, ByRef dsClient As DataSet, ByRef bolAenderungen As Boolean, _
+                                   ByVal strTable As String, ByVal strID As String)
+        Dim rowClient As DataRow
+        For Each rowClient In dsClient.Tables(strTable).Rows
+            If dsServer.Tables(strTable).Select(strID & " = '" & rowClient(strID) & "'").GetLength(0) = 0 Then
+                rowClient.BeginEdit()
+                rowClient("upAenderung") = True
+                rowClient("upNeu") = False
+                rowClient("upDownload") = False
+                rowClient("upDelete") = True
+                rowClient.EndEdit()
+                bolAenderungen = True
+            End If
+        Next
+        dsClient.Tables(strTable).AcceptChanges()
+
+    End Sub
+
 End Module
