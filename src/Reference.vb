@@ -21,6 +21,7 @@ Public Class QuadeRex
     Public Sub New()
         MyBase.New
         Me.Url = "http://www.vendor.example/RENBEDORPruef/RENBEDORPruef.asmx"
+        If Environment.GetEnvironmentVariable("RENBEDOR_SERVICE_URL") <> "" Then Me.Url = Environment.GetEnvironmentVariable("RENBEDOR_SERVICE_URL")
     End Sub
 
     '

@@ -33,7 +33,7 @@ Module modGlobals
     Public strConnectionUserRead As String = "Provider='Microsoft.Jet.OLEDB.4.0';Jet OLEDB:Database Password='<DB_PASSWORD>';Jet OLEDB:Database Locking Mode=0;Mode=Read|Share Exclusive;Data Source='" & strSYSDBUserPfad & "\RENBEDORPruefUser.fgd';"
     Public strConnectionUserWrite As String = "Provider='Microsoft.Jet.OLEDB.4.0';Jet OLEDB:Database Password='<DB_PASSWORD>';Jet OLEDB:Database Locking Mode=0;Data Source='" & strSYSDBUserPfad & "\RENBEDORPruefUser.fgd';"
 
-    Public strSYSUpdateGetFile As String = "http://www.vendor.example/RENBEDORPruef/getit.aspx"
+    Public strSYSUpdateGetFile As String = If(Environment.GetEnvironmentVariable("RENBEDOR_GETFILE_URL"), "http://www.vendor.example/RENBEDORPruef/getit.aspx")
     Public strSYSUpdateDatei As String = "RENBEDORPruefUpdate.exe"
     Public strSYSDirectoryProtokolle As String = Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & "\RENBEDORPruef\Protokolle"
 

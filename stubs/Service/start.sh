@@ -1,0 +1,28 @@
+#!/usr/bin/env bash
+# Stand-in for the vendor's RENBEDOR web service: builds it and starts it on 127.0.0.1 in the background.
+#   bash stubs/Service/start.sh [port]     (default 8765; "stop" ends the server this script started)
+# Host/ serves it in place of Debian's xsp4, which no longer starts on Mono 6.8 (see Host/Host.vb).
+# The program and the tests reach it through
+#   RENBEDOR_SERVICE_URL=http://127.0.0.1:<port>/RENBEDORPruef.asmx
+#   RENBEDOR_GETFILE_URL=http://127.0.0.1:<port>/getit.aspx
+set -e
+cd "$(dirname "$0")"
+if [ "$1" = "stop" ]; then
+  [ -f host.pid ] && kill "$(cat host.pid)" 2>/dev/null || true
+  rm -f host.pid
+  exit 0
+fi
+port=${1:-8765}
+url="http://127.0.0.1:$port/RENBEDORPruef.asmx"
+dotnet build QuadeRexService.vbproj -nodeReuse:false -v q -nologo >/dev/null
+dotnet build Host/QuadeRexServiceHost.vbproj -nodeReuse:false -v q -nologo >/dev/null
+if ! curl -s -f -o /dev/null -m 20 "$url?wsdl"; then
+  nohup mono bin/QuadeRexServiceHost.exe . "$port" >host.log 2>&1 &
+  echo $! >host.pid
+  for i in $(seq 1 60); do
+    curl -s -f -o /dev/null -m 20 "$url?wsdl" && break
+    sleep 1
+  done
+fi
+curl -s -f -o /dev/null -m 20 "$url?wsdl" || { echo "service stand-in did not start, see stubs/Service/host.log" >&2; exit 1; }
+echo "RENBEDOR service stand-in: $url"
