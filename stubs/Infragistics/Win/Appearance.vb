@@ -63,6 +63,25 @@ Namespace Infragistics.Win
         Public Property Name As String
         Public Property SizeInPoints As Single
 
+        ''' <summary>The designers set Bold/Italic as strings ("True", "False").</summary>
+        Public Property BoldAsString As String
+            Get
+                Return Bold.ToString()
+            End Get
+            Set(ByVal value As String)
+                Bold = CType([Enum].Parse(GetType(DefaultableBoolean), value, True), DefaultableBoolean)
+            End Set
+        End Property
+
+        Public Property ItalicAsString As String
+            Get
+                Return Italic.ToString()
+            End Get
+            Set(ByVal value As String)
+                Italic = CType([Enum].Parse(GetType(DefaultableBoolean), value, True), DefaultableBoolean)
+            End Set
+        End Property
+
         ''' <summary>The font these settings make of a base font.</summary>
         Public Function ToFont(ByVal baseFont As Font) As Font
             If baseFont Is Nothing Then baseFont = Control.DefaultFont
@@ -95,17 +114,50 @@ Namespace Infragistics.Win
         End Sub
 
         Public Property Key As String
+        ''' <summary>Raised when Image, BackColor or ForeColor changes, so a control showing this appearance can redraw.</summary>
+        Public Event Changed As EventHandler
+
+        Private _image As Object
         Public Property Image As Object
+            Get
+                Return _image
+            End Get
+            Set(ByVal value As Object)
+                _image = value
+                RaiseEvent Changed(Me, EventArgs.Empty)
+            End Set
+        End Property
+
         Public Property ImageBackground As Image
         Public Property ImageBackgroundStyle As ImageBackgroundStyle
         Public Property ImageHAlign As HAlign
         Public Property ImageVAlign As VAlign
         Public Property TextHAlign As HAlign
         Public Property TextVAlign As VAlign
-        Public Property BackColor As Color = Color.Empty
+        Private _backColor As Color = Color.Empty
+        Public Property BackColor As Color
+            Get
+                Return _backColor
+            End Get
+            Set(ByVal value As Color)
+                _backColor = value
+                RaiseEvent Changed(Me, EventArgs.Empty)
+            End Set
+        End Property
+
         Public Property BackColor2 As Color = Color.Empty
         Public Property BackGradientStyle As GradientStyle
-        Public Property ForeColor As Color = Color.Empty
+        Private _foreColor As Color = Color.Empty
+        Public Property ForeColor As Color
+            Get
+                Return _foreColor
+            End Get
+            Set(ByVal value As Color)
+                _foreColor = value
+                RaiseEvent Changed(Me, EventArgs.Empty)
+            End Set
+        End Property
+
         Public Property BorderColor As Color = Color.Empty
         Public Property BorderColor2 As Color = Color.Empty
         Public Property BorderColor3DBase As Color = Color.Empty
