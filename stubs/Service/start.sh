@@ -7,22 +7,19 @@
 #   RENBEDOR_GETFILE_URL=http://127.0.0.1:<port>/getit.aspx
 set -e
 cd "$(dirname "$0")"
-if [ "$1" = "stop" ]; then
-  [ -f host.pid ] && kill "$(cat host.pid)" 2>/dev/null || true
-  rm -f host.pid
-  exit 0
-fi
+# a server started here before is ended first, so the new build is the one served
+[ -f host.pid ] && kill "$(cat host.pid)" 2>/dev/null && sleep 1 || true
+rm -f host.pid
+[ "$1" = "stop" ] && exit 0
 port=${1:-8765}
 url="http://127.0.0.1:$port/RENBEDORPruef.asmx"
 dotnet build QuadeRexService.vbproj -nodeReuse:false -v q -nologo >/dev/null
 dotnet build Host/QuadeRexServiceHost.vbproj -nodeReuse:false -v q -nologo >/dev/null
-if ! curl -s -f -o /dev/null -m 20 "$url?wsdl"; then
-  nohup mono bin/QuadeRexServiceHost.exe . "$port" >host.log 2>&1 &
-  echo $! >host.pid
-  for i in $(seq 1 60); do
-    curl -s -f -o /dev/null -m 20 "$url?wsdl" && break
-    sleep 1
-  done
-fi
+nohup mono bin/QuadeRexServiceHost.exe . "$port" >host.log 2>&1 &
+echo $! >host.pid
+for i in $(seq 1 60); do
+  curl -s -f -o /dev/null -m 20 "$url?wsdl" && break
+  sleep 1
+done
 curl -s -f -o /dev/null -m 20 "$url?wsdl" || { echo "service stand-in did not start, see stubs/Service/host.log" >&2; exit 1; }
 echo "RENBEDOR service stand-in: $url"
