@@ -52,26 +52,12 @@ Namespace Infragistics.Win.UltraWinToolbars
         Friend Property ToolbarsManager As UltraToolbarsManager
     End Class
 
-    ''' <summary>Text overrides for the toolbars' own captions and tooltips (Resources.Customizer).</summary>
-    Public Class ResourceCustomizer
-        Private ReadOnly dicStrings As New Dictionary(Of String, String)(StringComparer.Ordinal)
-
-        Public Sub SetCustomizedString(ByVal name As String, ByVal value As String)
-            dicStrings(name) = value
-        End Sub
-
-        Public Function GetCustomizedString(ByVal name As String) As String
-            Dim value As String = Nothing
-            If dicStrings.TryGetValue(name, value) Then Return value
-            Return Nothing
-        End Function
-    End Class
-
+    ''' <summary>The texts of the toolbars' own captions and tooltips, which the program can replace.</summary>
     Public NotInheritable Class Resources
         Private Sub New()
         End Sub
 
-        Public Shared ReadOnly Property Customizer As New ResourceCustomizer
+        Public Shared ReadOnly Property Customizer As New Infragistics.Win.ResourceCustomizer
     End Class
 
     ''' <summary>The component that holds the tools, toolbars and ribbon of a form and raises ToolClick.</summary>
