@@ -59,30 +59,32 @@ Namespace Infragistics.Win
         End Function
     End Class
 
-    ''' <summary>Shows an editor's NullText in grey over it while it is empty and has no focus.</summary>
+    ''' <summary>Shows an editor's NullText in grey over it (a label beside it in the same parent) while it is empty and has no focus.</summary>
     Friend Class NullTextHint
         Private ReadOnly _host As Control
         Private ReadOnly _label As New Label
+        Private ReadOnly _rightGap As Integer
         Private _text As String = ""
 
         Public Sub New(ByVal host As Control, ByVal rightGap As Integer)
             _host = host
+            _rightGap = rightGap
             _label.AutoSize = False
+            _label.AutoEllipsis = True
             _label.BackColor = SystemColors.Window
             _label.ForeColor = SystemColors.GrayText
             _label.TextAlign = ContentAlignment.MiddleLeft
             _label.Visible = False
-            _label.Location = New Point(1, 1)
-            _label.Anchor = AnchorStyles.Left Or AnchorStyles.Top Or AnchorStyles.Right Or AnchorStyles.Bottom
             AddHandler _label.Click, Sub() _host.Focus()
-            _host.Controls.Add(_label)
-            Dim setSize As EventHandler = Sub() _label.Size = New Size(Math.Max(0, _host.ClientSize.Width - 2 - rightGap), Math.Max(0, Math.Min(_host.ClientSize.Height - 2, _host.Font.Height + 4)))
-            setSize(Nothing, EventArgs.Empty)
-            AddHandler _host.SizeChanged, setSize
+            AddHandler _host.ParentChanged, AddressOf Update
+            AddHandler _host.LocationChanged, AddressOf Update
+            AddHandler _host.SizeChanged, AddressOf Update
+            AddHandler _host.VisibleChanged, AddressOf Update
             AddHandler _host.FontChanged, Sub() _label.Font = _host.Font
             AddHandler _host.TextChanged, AddressOf Update
             AddHandler _host.GotFocus, AddressOf Update
             AddHandler _host.LostFocus, AddressOf Update
+            AddHandler _host.Leave, AddressOf Update
             AddHandler _host.EnabledChanged, AddressOf Update
         End Sub
 
@@ -105,7 +107,12 @@ Namespace Infragistics.Win
         End Sub
 
         Private Sub Update(ByVal sender As Object, ByVal e As EventArgs)
-            _label.Visible = _text <> "" AndAlso _host.Text = "" AndAlso Not _host.Focused AndAlso Not _host.ContainsFocus
+            If _label.Parent IsNot _host.Parent Then
+                If _label.Parent IsNot Nothing Then _label.Parent.Controls.Remove(_label)
+                If _host.Parent IsNot Nothing Then _host.Parent.Controls.Add(_label)
+            End If
+            _label.Bounds = New Rectangle(_host.Left + 2, _host.Top + 2, Math.Max(0, _host.Width - 4 - _rightGap), Math.Max(0, Math.Min(_host.Height - 4, _host.Font.Height + 4)))
+            _label.Visible = _text <> "" AndAlso _host.Visible AndAlso _host.Text = "" AndAlso Not _host.ContainsFocus
             If _label.Visible Then _label.BringToFront()
         End Sub
     End Class

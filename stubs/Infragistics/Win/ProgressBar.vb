@@ -61,18 +61,26 @@ Namespace Infragistics.Win.UltraWinProgressBar
             Dim rc As Rectangle = ClientRectangle
             g.Clear(SystemColors.Control)
             Dim intRange As Integer = MyBase.Maximum - Minimum
+            Dim rcFill As Rectangle = Rectangle.Empty
             If intRange > 0 AndAlso MyBase.Value > Minimum Then
-                Dim intBreite As Integer = CInt((rc.Width - 2) * CLng(MyBase.Value - Minimum) \ intRange)
+                rcFill = New Rectangle(1, 1, CInt((rc.Width - 2) * CLng(MyBase.Value - Minimum) \ intRange), rc.Height - 2)
                 Dim fill As Color = SystemColors.Highlight
                 If FillAppearance IsNot Nothing AndAlso Not FillAppearance.BackColor.IsEmpty Then fill = FillAppearance.BackColor
                 Using br As New SolidBrush(fill)
-                    g.FillRectangle(br, 1, 1, intBreite, rc.Height - 2)
+                    g.FillRectangle(br, rcFill)
                 End Using
             End If
             g.DrawRectangle(SystemPens.ControlDark, 0, 0, rc.Width - 1, rc.Height - 1)
             Dim fnt As Font = Font
             If FillAppearance IsNot Nothing AndAlso FillAppearance.FontData.IsSet Then fnt = FillAppearance.FontData.ToFont(Font)
-            TextRenderer.DrawText(g, DisplayText, fnt, rc, ForeColor, TextFormatFlags.HorizontalCenter Or TextFormatFlags.VerticalCenter Or TextFormatFlags.EndEllipsis)
+            Const flags As TextFormatFlags = TextFormatFlags.HorizontalCenter Or TextFormatFlags.VerticalCenter Or TextFormatFlags.EndEllipsis
+            ' Dark text beside the fill, light text on it.
+            TextRenderer.DrawText(g, DisplayText, fnt, rc, SystemColors.ControlText, flags)
+            If Not rcFill.IsEmpty Then
+                g.SetClip(rcFill)
+                TextRenderer.DrawText(g, DisplayText, fnt, rc, SystemColors.HighlightText, flags)
+                g.ResetClip()
+            End If
         End Sub
     End Class
 

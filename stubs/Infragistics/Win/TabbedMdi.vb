@@ -75,7 +75,7 @@ Namespace Infragistics.Win.UltraWinTabbedMdi
         Public Event TabSelected As EventHandler(Of MdiTabEventArgs)
 
         Public Sub New()
-            _strip.Height = _strip.ItemSize.Height + 4
+            _strip.Height = _strip.Font.Height + 10
             AddHandler _strip.SelectedIndexChanged, AddressOf Strip_SelectedIndexChanged
             AddHandler _strip.MouseUp, AddressOf Strip_MouseUp
             AddHandler _menu.Opening, AddressOf Menu_Opening
@@ -97,7 +97,7 @@ Namespace Infragistics.Win.UltraWinTabbedMdi
             Set(ByVal value As Global.Infragistics.Win.Appearance)
                 _appearance = value
                 ApplyTo(value, _strip)
-                _strip.Height = _strip.ItemSize.Height + 4
+                _strip.Height = _strip.Font.Height + 10
             End Set
         End Property
 
@@ -125,12 +125,7 @@ Namespace Infragistics.Win.UltraWinTabbedMdi
 
         ''' <summary>Docks the strip right above the MDI area, below the form's other docked bars.</summary>
         Private Sub PlaceStrip()
-            Dim client As MdiClient = _mdiParent.Controls.OfType(Of MdiClient)().FirstOrDefault()
-            If client Is Nothing Then
-                _strip.BringToFront()
-            Else
-                _mdiParent.Controls.SetChildIndex(_strip, _mdiParent.Controls.GetChildIndex(client) + 1)
-            End If
+            _strip.BringToFront()
         End Sub
 
         Private Function TabOf(ByVal frm As Form) As MdiTab
