@@ -22,7 +22,7 @@ Module modPrint
         Dim strGesNr As String
         Dim drAkt As DataRow
         Dim dvAkt As DataView
-        Dim MyAssembly As Reflection.Assembly = Reflection.Assembly.LoadFrom(System.Windows.Forms.Application.ExecutablePath)
+        Dim MyAssembly As Reflection.Assembly = Reflection.Assembly.GetExecutingAssembly()
         Dim MyXmlDoc As Xml.XmlDocument
         Dim MyStream As IO.Stream
 
@@ -154,7 +154,7 @@ Module modPrint
         Dim strGesNr As String
         Dim drAkt As DataRow
         Dim dvAkt As DataView
-        Dim MyAssembly As Reflection.Assembly = Reflection.Assembly.LoadFrom(System.Windows.Forms.Application.ExecutablePath)
+        Dim MyAssembly As Reflection.Assembly = Reflection.Assembly.GetExecutingAssembly()
         Dim MyXmlDoc As Xml.XmlDocument
         Dim MyStream As IO.Stream
 

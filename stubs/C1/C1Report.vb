@@ -6,7 +6,7 @@
 '       <Field Name=".." Left Top Width Height Text Column FontName FontSize Bold Italic Align
 '              Border="Box|Bottom" BackColor CanGrow /></Section></Report></Reports>
 ' Fields with a Column take the record's value; Text may hold {Page} and {Pages}. Document is a
-' PrintDocument that draws the pages (preview, print); RenderToImages draws them into images and
+' PrintDocument that draws the pages (preview, print); RenderPage draws one into an image and
 ' RenderToFile saves them as a PDF file through PDFsharp.
 
 Imports System.Drawing.Printing
@@ -419,24 +419,20 @@ Namespace C1.C1Report
             End Get
         End Property
 
-        ''' <summary>Draws every page into an image of intDpi dots per inch.</summary>
-        Public Function RenderToImages(ByVal intDpi As Integer) As List(Of Bitmap)
-            Render()
-            Dim lst As New List(Of Bitmap)
+        ''' <summary>Draws page intIndex (from 0) into an image of intDpi dots per inch.</summary>
+        Public Function RenderPage(ByVal intIndex As Integer, ByVal intDpi As Integer) As Bitmap
+            If lstPages Is Nothing Then Paginate()
             Dim szPage As Size = PageSize
-            For i As Integer = 0 To lstPages.Count - 1
-                ' Drawn at 100 dpi (a pixel is 1/100 inch) and scaled up to intDpi.
-                Dim bmp As New Bitmap(CInt(szPage.Width * intDpi / 100), CInt(szPage.Height * intDpi / 100))
-                bmp.SetResolution(100, 100)
-                Using g As Graphics = Graphics.FromImage(bmp)
-                    g.Clear(Color.White)
-                    g.ScaleTransform(intDpi / 100.0F, intDpi / 100.0F)
-                    g.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAlias
-                    DrawPage(g, i)
-                End Using
-                lst.Add(bmp)
-            Next
-            Return lst
+            ' Drawn at 100 dpi (a pixel is 1/100 inch) and scaled up to intDpi.
+            Dim bmp As New Bitmap(CInt(szPage.Width * intDpi / 100), CInt(szPage.Height * intDpi / 100))
+            bmp.SetResolution(100, 100)
+            Using g As Graphics = Graphics.FromImage(bmp)
+                g.Clear(Color.White)
+                g.ScaleTransform(intDpi / 100.0F, intDpi / 100.0F)
+                g.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAlias
+                DrawPage(g, intIndex)
+            End Using
+            Return bmp
         End Function
 
         ''' <summary>
@@ -447,7 +443,9 @@ Namespace C1.C1Report
             Const intDpi As Integer = 150
             Using pdf As New PdfSharp.Pdf.PdfDocument
                 pdf.Info.Title = strReportName
-                For Each bmp As Bitmap In RenderToImages(intDpi)
+                Render()
+                For i As Integer = 0 To lstPages.Count - 1
+                    Dim bmp As Bitmap = RenderPage(i, intDpi)
                     Dim pg As PdfSharp.Pdf.PdfPage = pdf.AddPage()
                     pg.Width = PdfSharp.Drawing.XUnit.FromInch(bmp.Width / intDpi)
                     pg.Height = PdfSharp.Drawing.XUnit.FromInch(bmp.Height / intDpi)
