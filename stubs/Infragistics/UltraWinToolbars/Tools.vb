@@ -95,9 +95,10 @@ Namespace Infragistics.Win.UltraWinToolbars
             End Set
         End Property
 
-        Friend Function GetImage() As Image
-            If appAppearance Is Nothing Then Return Nothing
-            Return appAppearance.GetImage()
+        ''' <summary>The image as it was set: a Bitmap or an Icon (Nothing when none).</summary>
+        Friend Function GetImage() As Object
+            If appAppearance Is Nothing OrElse Not (TypeOf appAppearance.Image Is Image OrElse TypeOf appAppearance.Image Is Icon) Then Return Nothing
+            Return appAppearance.Image
         End Function
     End Class
 

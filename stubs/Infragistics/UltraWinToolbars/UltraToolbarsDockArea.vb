@@ -356,10 +356,11 @@ Namespace Infragistics.Win.UltraWinToolbars
         End Function
 
         ''' <summary>The tool's image at the given size, its transparent colour keyed out.</summary>
-        Private Shared Function ToolImage(ByVal img As Image, ByVal intSize As Integer, ByVal clrTransparent As Color) As Image
-            If img Is Nothing Then Return Nothing
+        Private Shared Function ToolImage(ByVal objImage As Object, ByVal intSize As Integer, ByVal clrTransparent As Color) As Image
+            If objImage Is Nothing Then Return Nothing
             Dim bmp As New Bitmap(intSize, intSize)
-            Using src As New Bitmap(img)
+            ' An icon gives its picture of the wanted size, a bitmap is scaled to it.
+            Using src As Bitmap = If(TypeOf objImage Is Icon, New Icon(DirectCast(objImage, Icon), intSize, intSize).ToBitmap(), New Bitmap(DirectCast(objImage, Image)))
                 If Not clrTransparent.IsEmpty Then src.MakeTransparent(clrTransparent)
                 Using g As Graphics = Graphics.FromImage(bmp)
                     g.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
