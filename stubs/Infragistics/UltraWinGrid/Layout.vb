@@ -49,6 +49,7 @@ Namespace Infragistics.Win.UltraWinGrid
         Private eAllowRowFiltering As DefaultableBoolean
         Private eFilterUIType As FilterUIType
         Private strFilterRowPrompt As String = ""
+        Private eRowSizing As RowSizing
 
         Friend Sub New(ByVal owner As UltraGridLayout)
             layOwner = owner
@@ -136,6 +137,14 @@ Namespace Infragistics.Win.UltraWinGrid
         Public Property BorderStyleFilterOperator As UIElementBorderStyle
         Public Property SpecialRowSeparator As SpecialRowSeparator
         Public Property RowSizing As RowSizing
+            Get
+                Return eRowSizing
+            End Get
+            Set(ByVal value As RowSizing)
+                eRowSizing = value : Changed()
+            End Set
+        End Property
+
         Public Property ColumnAutoSizeMode As ColumnAutoSizeMode
         Public Property AllowColMoving As AllowColMoving
         Public Property AllowColSwapping As AllowColSwapping
@@ -279,6 +288,7 @@ Namespace Infragistics.Win.UltraWinGrid
         Private intWidth As Integer = 100
         Private strFormat As String
         Private eSortIndicator As SortIndicator
+        Private eMultiLine As DefaultableBoolean
 
         Friend Sub New(ByVal band As UltraGridBand, ByVal descriptor As PropertyDescriptor, ByVal index As Integer)
             Me.Band = band
@@ -326,6 +336,17 @@ Namespace Infragistics.Win.UltraWinGrid
             Set(ByVal value As Integer)
                 intWidth = value
                 If GridColumn IsNot Nothing Then GridColumn.Width = Math.Max(value, GridColumn.MinimumWidth)
+            End Set
+        End Property
+
+        ''' <summary>True wraps long cell texts onto more lines (the rows grow with RowSizing AutoFree).</summary>
+        Public Property CellMultiLine As DefaultableBoolean
+            Get
+                Return eMultiLine
+            End Get
+            Set(ByVal value As DefaultableBoolean)
+                eMultiLine = value
+                If GridColumn IsNot Nothing Then GridColumn.DefaultCellStyle.WrapMode = If(value = DefaultableBoolean.True, DataGridViewTriState.True, DataGridViewTriState.NotSet)
             End Set
         End Property
 

@@ -249,6 +249,12 @@ Namespace Infragistics.Win.UltraWinGrid
             End If
         End Sub
 
+        Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+            ' The bound list no longer reports to a closed grid.
+            If disposing Then blDaten = Nothing
+            MyBase.Dispose(disposing)
+        End Sub
+
         Protected Overrides Sub OnHandleCreated(ByVal e As EventArgs)
             MyBase.OnHandleCreated(e)
             EnsureRows()
@@ -377,6 +383,9 @@ Namespace Infragistics.Win.UltraWinGrid
                 Dim eModus As DataGridViewSelectionMode = If(ovr.CellClickAction = CellClickAction.RowSelect, DataGridViewSelectionMode.FullRowSelect, DataGridViewSelectionMode.RowHeaderSelect)
                 If dgvAnzeige.SelectionMode <> eModus Then dgvAnzeige.SelectionMode = eModus
                 dgvAnzeige.AllowUserToResizeRows = ovr.RowSizing <> RowSizing.Fixed AndAlso ovr.RowSizing <> RowSizing.AutoFixed
+                ' Auto sizing fits the shown rows' heights to their (wrapped) texts.
+                Dim eHoehe As DataGridViewAutoSizeRowsMode = If(ovr.RowSizing = RowSizing.AutoFree OrElse ovr.RowSizing = RowSizing.AutoFixed, DataGridViewAutoSizeRowsMode.DisplayedCellsExceptHeaders, DataGridViewAutoSizeRowsMode.None)
+                If dgvAnzeige.AutoSizeRowsMode <> eHoehe Then dgvAnzeige.AutoSizeRowsMode = eHoehe
                 If IsOpaque(DisplayLayout.Appearance.BackColor) Then dgvAnzeige.BackgroundColor = DisplayLayout.Appearance.BackColor
 
                 Dim appKopf As Appearance = ovr.HeaderAppearance
