@@ -55,6 +55,9 @@ Public Class ReportExcelTests
             Dim ds As New DataSet
             ds.Tables.Add(ProjektDaten())
             GetType(frmProjekteEingabe).GetField("dsProjektDaten", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(frm, ds)
+            Dim dsZ As New DataSet
+            dsZ.Tables.Add("staPruefbuchZDaten")
+            GetType(frmProjekteEingabe).GetField("dsProjektZDaten", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(frm, dsZ)
             frm.ListfillProjektDaten()
             frm.txtProjektkennung.Text = "Schule Nord"
             Using tim As Timer = DialogBeantworter(strDatei)

@@ -296,7 +296,8 @@ Namespace C1.C1Report
                     Dim strText As String = GetFieldText(fld, rec)
                     If strText <> "" Then
                         Using sf As StringFormat = NeuesFormat(fld)
-                            Dim szText As SizeF = g.MeasureString(strText, fld.Font, New SizeF(fld.Width - 4, 100000), sf)
+                            ' Measured a little narrower than drawn, so a drawn line never wraps more often.
+                            Dim szText As SizeF = g.MeasureString(strText, fld.Font, New SizeF(fld.Width - 8, 100000), sf)
                             sngGrow = Math.Max(sngGrow, szText.Height + 4 - fld.Height)
                         End Using
                     End If
