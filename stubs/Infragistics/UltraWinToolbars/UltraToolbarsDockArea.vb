@@ -153,10 +153,11 @@ Namespace Infragistics.Win.UltraWinToolbars
                     If r.Left < 0 Then intScroll += r.Left
                     If r.Right > Width Then intScroll += r.Right - Width
                     If intScroll < 0 Then intScroll = 0
-                    MakeHeaders()
-                    Invalidate()
+                    Exit For
                 End If
             Next
+            MakeHeaders()
+            Invalidate()
         End Sub
 
         ''' <summary>Shows the groups of the selected tab anew and sizes the dock area.</summary>
