@@ -159,13 +159,15 @@ Namespace Infragistics.Win.UltraWinEditors
             End Set
         End Property
 
-        ''' <summary>The DataValue of the chosen entry (bound list: its ValueMember); typed text otherwise; Nothing when empty.</summary>
+        ''' <summary>The DataValue of the chosen entry (bound list: its ValueMember); else the typed text (not with LimitToList); Nothing when empty.</summary>
         Public Property Value As Object
             Get
                 Dim intIndex As Integer = SelectedIndex
                 If intIndex < 0 AndAlso Text <> "" Then intIndex = FindStringExact(Text)
                 If intIndex >= 0 Then Return ItemValue(intIndex)
                 If Text = "" Then Return Nothing
+                ' With LimitToList, typed text that is no entry is no value: the last one stays.
+                If LimitToList Then Return _lastValue
                 Return Text
             End Get
             Set(ByVal value As Object)

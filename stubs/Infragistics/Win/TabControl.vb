@@ -127,6 +127,8 @@ Namespace Infragistics.Win.UltraWinTabControl
             Set(ByVal value As Boolean)
                 _enabled = value
                 If _page IsNot Nothing Then _page.Enabled = value
+                ' a tab enabled while none is selected becomes the selected one
+                If value AndAlso Owner IsNot Nothing AndAlso Owner.SelectedTab Is Nothing Then Owner.ArrangePages()
             End Set
         End Property
     End Class
@@ -272,25 +274,31 @@ Namespace Infragistics.Win.UltraWinTabControl
             For Each t As UltraTab In Tabs
                 If t.Visible AndAlso t.TabPage IsNot Nothing Then lstSoll.Add(t.TabPage)
             Next
+            Dim zielSeite As TabPage = Nothing
+            If aktSeite IsNot Nothing AndAlso lstSoll.Contains(aktSeite) Then
+                zielSeite = aktSeite
+            Else
+                Dim erste As UltraTab = Tabs.FirstOrDefault(Function(t) t.Visible AndAlso t.Enabled AndAlso t.TabPage IsNot Nothing)
+                If erste IsNot Nothing Then zielSeite = erste.TabPage Else zielSeite = lstSoll.FirstOrDefault()
+            End If
             bolEinfuegen = True
             Try
-                For i As Integer = TabPages.Count - 1 To 0 Step -1
-                    If Not lstSoll.Contains(TabPages(i)) Then TabPages.RemoveAt(i)
-                Next
+                ' Pages come in first and go last, so the control never runs out of pages while
+                ' the focus is on one that goes.
                 For i As Integer = 0 To lstSoll.Count - 1
                     If i < TabPages.Count AndAlso TabPages(i) Is lstSoll(i) Then Continue For
                     If TabPages.Contains(lstSoll(i)) Then TabPages.Remove(lstSoll(i))
                     TabPages.Insert(i, lstSoll(i))
                 Next
+                If zielSeite IsNot Nothing Then SelectedTab = zielSeite
+                If TabPages.Count > lstSoll.Count AndAlso ContainsFocus AndAlso Not Focused Then Focus()
+                For i As Integer = TabPages.Count - 1 To lstSoll.Count Step -1
+                    TabPages.RemoveAt(i)
+                Next
             Finally
                 bolEinfuegen = False
             End Try
-            If aktSeite IsNot Nothing AndAlso lstSoll.Contains(aktSeite) Then
-                SelectedTab = aktSeite
-            Else
-                Dim erste As UltraTab = Tabs.FirstOrDefault(Function(t) t.Visible AndAlso t.Enabled AndAlso t.TabPage IsNot Nothing)
-                If erste IsNot Nothing Then SelectedTab = erste.TabPage
-            End If
+            If SelectedTab Is Nothing AndAlso zielSeite IsNot Nothing Then SelectedTab = zielSeite
             ShowSharedControls()
         End Sub
 
