@@ -114,4 +114,33 @@ Public Class InfragisticsControlsTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub HauptfensterFolgtMitDemRibbonDemGewaehltenUndDemNachSchliessenAktivenMdiTab()
+        Using frm As New frmHaupt
+            frm.Show()
+            ' the start timer (licence check) is not part of this job
+            frm.timStart.Stop()
+            Dim frmProjekte As New frmProjekteListe With {.MdiParent = frm}
+            frmProjekte.Show()
+            frmProjekte.timStart.Stop()
+            Dim frmPruefbuecher As New frmPruefbuchListe With {.MdiParent = frm}
+            frmPruefbuecher.Show()
+            frmPruefbuecher.timStart.Stop()
+            Warten()
+            Dim ribbon = frm.MainUltraToolbarsManager.Ribbon
+            Assert.Same(frmPruefbuecher, frm.UltraTabbedMdiManager1.ActiveTab.Form)
+
+            ' choosing the first MDI tab brings its form and its ribbon tab to the front
+            DirectCast(frm.Controls.Find("TabbedMdiStrip", False).Single(), TabControl).SelectedIndex = 0
+            Warten()
+            Assert.Same(frmProjekte, frm.ActiveMdiChild)
+            Assert.Equal("Projekte", ribbon.SelectedTab.Key)
+
+            frmProjekte.Close()
+            Warten()
+            Assert.Same(frmPruefbuecher, frm.UltraTabbedMdiManager1.ActiveTab.Form)
+            Assert.Equal("Pruefbuch", ribbon.SelectedTab.Key)
+        End Using
+    End Sub
+
 End Class
