@@ -233,7 +233,7 @@ Partial Public Class frmProjekteEingabe
                 aktfrmHaupt.Cursor = Cursors.Default
             Catch ex As Exception
                 frmP.Dispose()
-                aktfrmHaupt.Enabled = False
+                aktfrmHaupt.Enabled = True
                 Me.Cursor = Cursors.Default
                 aktfrmHaupt.Cursor = Cursors.Default
             End Try
