@@ -931,6 +931,7 @@ Public Class frmProjektAssistent
             If Not IsDBNull(drRow.Item("LG")) Then strLG = drRow.Item("LG").ToString
             If Not IsDBNull(drRow.Item("ULG")) Then strULG = drRow.Item("ULG").ToString
             If Not IsDBNull(drRow.Item("Pos")) Then strPos = drRow.Item("Pos").ToString
+            If Not IsDBNull(drRow.Item("FPos")) Then strFPos = drRow.Item("FPos").ToString
             '
             If strLG.Length > 0 Then
                 ' wandle die Zahl in einen 2-stelligen String

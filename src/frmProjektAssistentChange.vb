@@ -884,6 +884,7 @@ LabelEnd:
             If Not IsDBNull(row.Item("Pos")) Then
                 strPos = row.Item("Pos").ToString
             End If
+            If Not IsDBNull(row.Item("FPos")) Then strFPos = row.Item("FPos").ToString
 
             If strLG.Length > 0 Then
                 strLG = "00" & strLG
