@@ -263,7 +263,7 @@ Namespace Infragistics.Win.UltraWinEditors
             MyBase.OnValidating(e)
             Dim intIndex As Integer = FindStringExact(Text)
             If intIndex >= 0 Then
-                If SelectedIndex <> intIndex Then SelectedIndex = intIndex
+                If SelectedIndex < 0 OrElse GetItemText(Items(SelectedIndex)) <> Text Then SelectedIndex = intIndex
             ElseIf LimitToList Then
                 Dim args As New ValidationErrorEventArgs(Text)
                 RaiseEvent ItemNotInList(Me, args)
