@@ -10,9 +10,11 @@ Public Class GridTests
     Implements IDisposable
 
     Private ReadOnly dtAlt As DataTable = dtProjekte
+    Private ReadOnly frmHauptAlt As frmHaupt = aktfrmHaupt
 
     Public Sub Dispose() Implements IDisposable.Dispose
         dtProjekte = dtAlt
+        aktfrmHaupt = frmHauptAlt
     End Sub
 
     Private Shared Function Anzeige(ByVal grid As Control) As DataGridView
@@ -47,6 +49,8 @@ Public Class GridTests
     <Fact>
     Public Sub DoppelklickAufProjektzeileOeffnetDiesesProjekt()
         SetzeProjekte()
+        ' Without a main window the project opens as a window of its own.
+        aktfrmHaupt = Nothing
         Using frm As New frmProjekteListe
             frm.ListFill()
             Dim dgv As DataGridView = Anzeige(frm.dgProjekt)
