@@ -356,7 +356,8 @@ Public Class frmProtokollUpdate
         End Try
 
 
-        ' "FEHLER" from the decrypted version header means nothing is downloaded.
+        ' "FEHLER" from the decrypted version header means nothing is downloaded; the server's
+        ' message is shown instead.
         If strIDVersion <> "FEHLER" Then
             ' KEIN Fehler: Download ausführen
             Dim lenComplete As Long = myHttpWebResponse.ContentLength
@@ -521,6 +522,10 @@ Public Class frmProtokollUpdate
             ' Sets Status "Update" and closes the form.
             Me.Invoke(d3a, New Object() {False})
 
+        Else
+            ' Der Server lehnt den Download ab: abschliessen und seine Meldung anzeigen
+            Me.Invoke(New DownloadCompleteSafe(AddressOf Me.DownloadComplete), New Object() {True})
+            Me.Invoke(New MethodInvoker(Sub() Me.lblNachrichten.Text = strMeldung))
         End If
 
 

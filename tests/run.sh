@@ -2,7 +2,11 @@
 # Builds the program and its tests, starts the service stand-in, and runs the tests under Mono with a virtual display.
 set -euo pipefail
 cd "$(dirname "$0")/.."
+root="$(pwd)"
 dotnet build tests/QuadeRex.Tests.vbproj -nodeReuse:false
+bash stubs/Service/start.sh
+trap 'bash "$root/stubs/Service/start.sh" stop' EXIT
+export RENBEDOR_SERVICE_URL=http://127.0.0.1:8765/RENBEDORPruef.asmx RENBEDOR_GETFILE_URL=http://127.0.0.1:8765/getit.aspx
 export MONO_IOMAP=all
 runner="$(find "${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3" -name xunit.console.exe -path '*net48*' | head -1)"
 cd tests/bin/Debug
