@@ -383,9 +383,6 @@ Namespace Infragistics.Win.UltraWinGrid
                 Dim eModus As DataGridViewSelectionMode = If(ovr.CellClickAction = CellClickAction.RowSelect, DataGridViewSelectionMode.FullRowSelect, DataGridViewSelectionMode.RowHeaderSelect)
                 If dgvAnzeige.SelectionMode <> eModus Then dgvAnzeige.SelectionMode = eModus
                 dgvAnzeige.AllowUserToResizeRows = ovr.RowSizing <> RowSizing.Fixed AndAlso ovr.RowSizing <> RowSizing.AutoFixed
-                ' Auto sizing fits the shown rows' heights to their (wrapped) texts.
-                Dim eHoehe As DataGridViewAutoSizeRowsMode = If(ovr.RowSizing = RowSizing.AutoFree OrElse ovr.RowSizing = RowSizing.AutoFixed, DataGridViewAutoSizeRowsMode.DisplayedCellsExceptHeaders, DataGridViewAutoSizeRowsMode.None)
-                If dgvAnzeige.AutoSizeRowsMode <> eHoehe Then dgvAnzeige.AutoSizeRowsMode = eHoehe
                 If IsOpaque(DisplayLayout.Appearance.BackColor) Then dgvAnzeige.BackgroundColor = DisplayLayout.Appearance.BackColor
 
                 Dim appKopf As Appearance = ovr.HeaderAppearance
@@ -441,6 +438,35 @@ Namespace Infragistics.Win.UltraWinGrid
             Finally
                 intSync -= 1
             End Try
+            FitRowHeights()
+        End Sub
+
+        ''' <summary>With RowSizing Auto*, the shown rows grow to the wrapped texts of their CellMultiLine columns.</summary>
+        Private Sub FitRowHeights()
+            Dim eGroesse As RowSizing = DisplayLayout.Override.RowSizing
+            If Band0 Is Nothing OrElse (eGroesse <> RowSizing.AutoFree AndAlso eGroesse <> RowSizing.AutoFixed) Then Exit Sub
+            Dim lstMehrzeilig As List(Of UltraGridColumn) = Band0.Columns.Where(Function(c) c.CellMultiLine = DefaultableBoolean.True AndAlso Not c.Hidden).ToList()
+            If lstMehrzeilig.Count = 0 Then Exit Sub
+            Dim intVon As Integer = Math.Max(dgvAnzeige.FirstDisplayedScrollingRowIndex, Offset)
+            Dim intBis As Integer = Math.Min(dgvAnzeige.RowCount - 1, intVon + dgvAnzeige.DisplayedRowCount(True) + 5)
+            For i As Integer = intVon To intBis
+                Dim row As UltraGridRow = RowAt(i)
+                If row Is Nothing Then Continue For
+                Dim intHoehe As Integer = dgvAnzeige.RowTemplate.Height
+                For Each col As UltraGridColumn In lstMehrzeilig
+                    Dim sz As Size = TextRenderer.MeasureText(row.Cells(col).Text, dgvAnzeige.Font, New Size(Math.Max(col.GridColumn.Width - 6, 10), Integer.MaxValue), TextFormatFlags.WordBreak)
+                    intHoehe = Math.Max(intHoehe, sz.Height + 6)
+                Next
+                If dgvAnzeige.Rows(i).Height <> intHoehe Then dgvAnzeige.Rows(i).Height = intHoehe
+            Next
+        End Sub
+
+        Private Sub dgvAnzeige_Scroll(ByVal sender As Object, ByVal e As ScrollEventArgs) Handles dgvAnzeige.Scroll
+            If e.ScrollOrientation = ScrollOrientation.VerticalScroll Then FitRowHeights()
+        End Sub
+
+        Private Sub dgvAnzeige_SizeChanged(ByVal sender As Object, ByVal e As EventArgs) Handles dgvAnzeige.SizeChanged, dgvAnzeige.ColumnWidthChanged
+            FitRowHeights()
         End Sub
 
         ''' <summary>Shows the grid's active row and selection in the DataGridView.</summary>
