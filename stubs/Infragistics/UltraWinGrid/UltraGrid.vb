@@ -49,7 +49,7 @@ Namespace Infragistics.Win.UltraWinGrid
                 .AllowUserToAddRows = False
                 .AllowUserToDeleteRows = False
                 .AllowUserToOrderColumns = False
-                .EditMode = DataGridViewEditMode.EditProgrammatically
+                .EditMode = DataGridViewEditMode.EditOnKeystrokeOrF2
                 .SelectionMode = DataGridViewSelectionMode.FullRowSelect
                 .BackgroundColor = SystemColors.Window
                 .BorderStyle = BorderStyle.FixedSingle
