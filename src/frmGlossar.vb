@@ -14,7 +14,7 @@ Public Class frmGlossar
 
         Try
             'Resource auslesen
-            Dim a As System.Reflection.Assembly = System.Reflection.Assembly.LoadFrom(System.Windows.Forms.Application.ExecutablePath)
+            Dim a As System.Reflection.Assembly = System.Reflection.Assembly.GetExecutingAssembly()
             ' If this name is not found, the stream is Nothing, the reader throws, and the catch
             ' leaves sLizenz empty.
             Dim s As System.IO.Stream = a.GetManifestResourceStream("QuadeRex.Kurzbeschreibung_Spaltenaufbau.rtf")
