@@ -73,4 +73,27 @@ Public Class ServiceTests
         File.Delete(strZiel)
     End Sub
 
+    <Fact>
+    Public Sub ProtokolldownloadZeigtDieAblehnungDesServers()
+        If Environment.GetEnvironmentVariable("RENBEDOR_GETFILE_URL") = "" Then strSYSUpdateGetFile = "http://127.0.0.1:8765/getit.aspx"
+        Using frm As New frmProtokollUpdate
+            frm.aktLizenzPur = New clsLizenzPur("", "", "", "", "")
+            Dim h As IntPtr = frm.Handle ' for the worker's Invoke
+            Dim tForm As Type = GetType(frmProtokollUpdate)
+            tForm.GetMethod("ReaderVersionDatenlesen", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, Nothing)
+            tForm.GetMethod("butWeiter_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, New Object() {frm, EventArgs.Empty})
+            Dim datEnde As Date = Now.AddSeconds(30)
+            Do While frm.aktLizenzPur.Status <> "Fehler" AndAlso Now < datEnde
+                Application.DoEvents()
+                Threading.Thread.Sleep(20)
+            Loop
+            Application.DoEvents()
+            Assert.Equal("Fehler", frm.aktLizenzPur.Status)
+            Assert.Contains("Lizenz", frm.lblNachrichten.Text)
+            ' Abbrechen now closes the dialog.
+            tForm.GetMethod("butAbbruch_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, New Object() {frm, EventArgs.Empty})
+            Assert.Equal("Close", frm.aktLizenzPur.Status)
+        End Using
+    End Sub
+
 End Class
