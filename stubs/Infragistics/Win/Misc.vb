@@ -115,6 +115,11 @@ Namespace Infragistics.Win.Misc
             Controls.Add(ClientArea)
         End Sub
 
+        ' The client area follows at once, also while layout is suspended, so controls anchored in it keep their distances.
+        Protected Overrides Sub OnSizeChanged(ByVal e As EventArgs)
+            MyBase.OnSizeChanged(e) : If ClientArea IsNot Nothing Then ClientArea.Bounds = DisplayRectangle
+        End Sub
+
         ''' <summary>The inner panel that holds the panel's controls.</summary>
         Public ReadOnly Property ClientArea As Panel
 
