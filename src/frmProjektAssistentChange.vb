@@ -570,6 +570,7 @@ Public Class frmProjektAssistentChange
                 'prüfen ob die Daten DID enthalten sind
 
                 If Not IsNothing(aktProjektDetail.dtDatenExport) AndAlso Not IsNothing(aktProjektDetail.dtDatenPruefbuch) Then
+                    DatenloeschenProjekteDatenExport(myConnData)
                     DatenschreibenProjektDaten(myConnData)
                 End If
 
