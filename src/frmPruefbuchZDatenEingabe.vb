@@ -346,7 +346,7 @@ Public Class frmPruefbuchZDatenEingabe
                 strFeldname = strFeldname.Substring(3, strFeldname.Length - 3)
                 cmbFeld = aktSteuerelement
                 If cmbFeld.Text <> "" Then
-                    drAkt(strFeldname) = cmbFeld.Text
+                    drAkt(strFeldname) = cmbFeld.Value
                 Else
                     drAkt(strFeldname) = DBNull.Value
                 End If

@@ -125,7 +125,7 @@ Public Class ZusatzbuchTests
     End Sub
 
     ' answers the next row dialog: fills LG and Prüfgut (or only changes Bemerkung) and saves
-    Private Shared Function ZeilenDialog(ByVal strLG As String, ByVal strPruefgut As String) As Timer
+    Private Shared Function ZeilenDialog(ByVal strLG As String, ByVal strPruefgut As String, Optional ByVal strPruefart As String = Nothing) As Timer
         Dim tim As New Timer With {.Interval = 100}
         AddHandler tim.Tick, Sub()
                                  Dim dlg = Application.OpenForms.OfType(Of frmPruefbuchZDatenEingabe)().FirstOrDefault()
@@ -133,6 +133,7 @@ Public Class ZusatzbuchTests
                                  tim.Stop()
                                  If strLG IsNot Nothing Then dlg.txtLG.Text = strLG
                                  dlg.txtPruefgut.Text = strPruefgut
+                                 If strPruefart IsNot Nothing Then CType(dlg.FindControl("cmbPruefart"), ComboBox).SelectedIndex = CType(dlg.FindControl("cmbPruefart"), ComboBox).FindStringExact(strPruefart)
                                  dlg.butSchreiben.PerformClick()
                              End Sub
         tim.Start()
@@ -252,6 +253,18 @@ Public Class ZusatzbuchTests
         Dim dt = Abfrage("SELECT IDPruefbuchZDaten, Pruefgut FROM staPruefbuchZDaten ORDER BY LG")
         Assert.Equal({"A-1", "A-2"}, Spalte(dt, "IDPruefbuchZDaten"))
         Assert.Equal({"Gussasphalt", "Stahl"}, Spalte(dt, "Pruefgut"))
+    End Sub
+
+    <Fact>
+    Public Sub ZeileSpeichertDenCodeDerPruefartNichtIhrenAnzeigetext()
+        Using frm = EingabeOeffnen(Nothing, 1)
+            ' the list shows "KKP" for the code KP
+            Using tim = ZeilenDialog("01", "Beton C25", "KKP")
+                CType(frm.FindControl("butNeuPruefbuchZDaten"), Button).PerformClick()
+            End Using
+            Assert.Equal("KP", frm.dgPruefbuchZDaten.Rows(0).Cells("Pruefart").Value)
+            frm.Dispose()
+        End Using
     End Sub
 
     <Fact>
