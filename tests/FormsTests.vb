@@ -14,6 +14,7 @@ Public Class FormsTests
     Private ReadOnly strDBAlt() As String = {strSYSDBPfad, strConnectionRead}
     Private ReadOnly strLizenzAlt() As String = {strSYSAppKunde, strSYSAppOrt, strSYSAppLizenzkey, strSYSMachineID}
     Private ReadOnly strUrlAlt As String = Environment.GetEnvironmentVariable("RENBEDOR_SERVICE_URL")
+    Private ReadOnly frmHauptAlt As frmHaupt = aktfrmHaupt
     Private ReadOnly strOrdner As String = Path.Combine(Path.GetTempPath(), "QuadeRexForms" & Guid.NewGuid.ToString("N"))
 
     Public Sub New()
@@ -30,6 +31,7 @@ Public Class FormsTests
         strSYSDBPfad = strDBAlt(0) : strConnectionRead = strDBAlt(1)
         strSYSAppKunde = strLizenzAlt(0) : strSYSAppOrt = strLizenzAlt(1) : strSYSAppLizenzkey = strLizenzAlt(2) : strSYSMachineID = strLizenzAlt(3)
         Environment.SetEnvironmentVariable("RENBEDOR_SERVICE_URL", strUrlAlt)
+        If aktfrmHaupt IsNot frmHauptAlt Then aktfrmHaupt.Dispose() : aktfrmHaupt = frmHauptAlt
         If Directory.Exists(strOrdner) Then Directory.Delete(strOrdner, True)
     End Sub
 
@@ -103,20 +105,25 @@ Public Class FormsTests
         cn.Close()
     End Sub
 
+    ' opens the book as the list does and waits for the form's first timer tick to load it
+    Private Function PruefbuchOeffnen(ByVal strID As String, ByVal strTitel As String) As frmPruefbuchEingabe
+        Using frmListe As New frmPruefbuchListe
+            GetType(frmPruefbuchListe).GetMethod("openPruefbuch", BindingFlags.Instance Or BindingFlags.NonPublic) _
+                .Invoke(frmListe, New Object() {strID, strTitel})
+        End Using
+        Dim frm As frmPruefbuchEingabe = Application.OpenForms.OfType(Of frmPruefbuchEingabe)().Single()
+        Dim datEnde As Date = Now.AddSeconds(10)
+        Do While frm.txtBezeichnung.Text = "" AndAlso Now < datEnde
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
+        Return frm
+    End Function
+
     <Fact>
     Public Sub PruefbuchansichtAusDerListeZeigtDieZeilenDesBuchs()
         PruefbuecherAnlegen()
-        Using frmListe As New frmPruefbuchListe
-            GetType(frmPruefbuchListe).GetMethod("openPruefbuch", BindingFlags.Instance Or BindingFlags.NonPublic) _
-                .Invoke(frmListe, New Object() {"PB1", "Prüfbuch Tiefbau"})
-        End Using
-        Dim frm As frmPruefbuchEingabe = Application.OpenForms.OfType(Of frmPruefbuchEingabe)().Single()
-        Try
-            Dim datEnde As Date = Now.AddSeconds(10)
-            Do While frm.txtBezeichnung.Text = "" AndAlso Now < datEnde
-                Application.DoEvents()
-                Threading.Thread.Sleep(20)
-            Loop
+        Using frm As frmPruefbuchEingabe = PruefbuchOeffnen("PB1", "Prüfbuch Tiefbau")
             Assert.Equal("PB1", frm.aktSTRIDPruefbuch)
             Assert.Equal("Prüfbuch Tiefbau", frm.txtBezeichnung.Text)
             Assert.Equal(New DateTime(2024, 1, 1).ToShortDateString, frm.lblGueltigAb.Text)
@@ -126,10 +133,37 @@ Public Class FormsTests
             Assert.Equal("Datensätze: 2", frm.lblDatensaetze.Text)
             ' the view is read-only
             Assert.False(frm.dgPruefbuchDaten.DisplayLayout.Override.AllowUpdate = Infragistics.Win.DefaultableBoolean.True)
-        Finally
             frm.Close()
-            frm.Dispose()
-        End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PruefbuchDruckNimmtNurDieZeilenDieDerFilterDurchlaesst()
+        PruefbuecherAnlegen()
+        aktfrmHaupt = New frmHaupt
+        Using frm As frmPruefbuchEingabe = PruefbuchOeffnen("PB1", "Prüfbuch Tiefbau")
+            ' "Asph" typed into the filter row's Prüfgut cell
+            frm.butFilter.Checked = True
+            Dim dgv As DataGridView = frm.dgPruefbuchDaten.Controls.OfType(Of DataGridView)().Single()
+            dgv.Rows(0).Cells(dgv.Columns.Cast(Of DataGridViewColumn).Single(Function(c) c.HeaderText = "Prüfgut").Index).Value = "Asph"
+            Dim datEnde As Date = Now.AddSeconds(5)
+            Do While frm.lblDatensaetze.Text <> "Datensätze: 1" AndAlso Now < datEnde
+                Application.DoEvents()
+            Loop
+            Assert.Equal("Datensätze: 1", frm.lblDatensaetze.Text)
+            GetType(frmPruefbuchEingabe).GetMethod("makePrint", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(frm, Nothing)
+            Using frmP As frmPrint = Application.OpenForms.OfType(Of frmPrint)().Single()
+                Dim dv As DataView = CType(frmP.aktC1Report.DataSource.Recordset, DataView)
+                Assert.Equal(1, dv.Count)
+                Assert.Equal("D2", dv(0)("IDPruefbuchDaten"))
+                Assert.Equal("02 01 01", dv(0)("Gesamtnummer"))
+                Assert.Equal("Prüfbuch Prüfbuch Tiefbau", frmP.aktC1Report.Fields("lblPrüfbuch").Text)
+                frmP.Close()
+            End Using
+            ' the book's own rows stay as they were
+            Assert.Equal(2, frm.dgPruefbuchDaten.Rows.Count)
+            frm.Close()
+        End Using
     End Sub
 
     <Fact>
