@@ -133,6 +133,19 @@ Public Class FormsTests
             Assert.Equal("Datensätze: 2", frm.lblDatensaetze.Text)
             ' the view is read-only
             Assert.False(frm.dgPruefbuchDaten.DisplayLayout.Override.AllowUpdate = Infragistics.Win.DefaultableBoolean.True)
+
+            ' a row opens in the row view, which reads it from the book's data set
+            Dim strGelesen As String = ""
+            Using t As New Timer With {.Interval = 200}
+                AddHandler t.Tick, Sub()
+                                       For Each d In Application.OpenForms.OfType(Of frmPruefbuchDatenEingabe)().ToArray
+                                           t.Stop() : strGelesen = d.txtPruefgut.Text : d.Close()
+                                       Next
+                                   End Sub
+                t.Start()
+                GetType(frmPruefbuchEingabe).GetMethod("openPruefbuchDaten", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(frm, New Object() {"D1"})
+            End Using
+            Assert.Equal("Beton", strGelesen)
             frm.Close()
         End Using
     End Sub
