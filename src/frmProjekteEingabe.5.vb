@@ -191,7 +191,7 @@ Partial Public Class frmProjekteEingabe
 
     End Sub
 
-    Private Sub TXT_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtProjektkennung.TextChanged
+    Private Sub TXT_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtProjektkennung.TextChanged, txtBeschreibung.TextChanged
         ' Only edits made by the user mark the field red and enable Save. Changes made while
         ' loading are ignored.
         If bolAufbau = False Then
