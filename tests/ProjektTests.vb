@@ -195,7 +195,7 @@ Public Class ProjektTests
     End Sub
 
     <Fact>
-    Public Sub EditorSpeichertBezeichnungUndZusatzbuchDessenPassendeZeilenHinzukommen()
+    Public Sub EditorSpeichertBezeichnungBeschreibungUndZusatzbuchDessenPassendeZeilenHinzukommen()
         Dim strID As String = ProjektAusAssistent()
         SqlAusfuehren("INSERT INTO staPruefbuchZ (IDPruefbuchZ, IDPruefbuch, Bezeichnung, nAktiv) VALUES (?, ?, ?, 0)", "Z1", "PB1", "Eigene Zusätze")
         For Each zeile In {New String() {"ZD1", "4", "B", "Zusatz Drehbeschlag"}, New String() {"ZD2", "9", "", "Zusatz nicht im LV"}}
@@ -205,6 +205,9 @@ Public Class ProjektTests
         Using frm As frmProjekteEingabe = Editor(strID)
             Assert.Equal("LV-17 Schule Nord", frm.txtProjektkennung.Text)
             Assert.Equal(3, frm.dgProjektDaten.Rows.Count)
+            ' An edit of the description alone can be saved.
+            frm.txtBeschreibung.Text = "Abnahme im Mai"
+            Assert.True(frm.MainUltraToolbarsManager.Tools("frmProjektEingabeMnuProjektSpeichern").SharedProps.Enabled)
             frm.txtProjektkennung.Text = "Schule Nord, Fenster"
             DirectCast(Privat(frm, "cmSIDPruefbuchZ"), Infragistics.Win.UltraWinEditors.UltraComboEditor).Value = "Z1"
             Assert.Contains("Z|04|B|Zusatz Drehbeschlag", Gridzeilen(frm))
@@ -213,6 +216,7 @@ Public Class ProjektTests
         End Using
 
         Assert.Equal("Schule Nord, Fenster", GetProjekt(strID).Projektkennung)
+        Assert.Equal("Abnahme im Mai", GetProjekt(strID).Beschreibung)
         ' Opened again, the saved additional book is merged in while reading.
         Using frm As frmProjekteEingabe = Editor(strID)
             Assert.Equal("Eigene Zusätze", DirectCast(Privat(frm, "cmSIDPruefbuchZ"), Infragistics.Win.UltraWinEditors.UltraComboEditor).Text)
