@@ -26,6 +26,14 @@ Public Class frmPruefbuchZListe
 
                 openPruefbuchZ(dgPruefbuchZ.Selected.Rows(0).Cells("IDPruefbuchZ").Text, dgPruefbuchZ.Selected.Rows(0).Cells("Bezeichnung").Text)
 
+            Case "frmPruefbuchZListeMnuPruefbuchZKopieren"
+                If dgPruefbuchZ.Selected.Rows.Count <> 1 Then
+                    MsgBox("Bitte wählen Sie eine Sammlung aus!", MsgBoxStyle.Information)
+                    Exit Select
+                End If
+
+                openPruefbuchZ(dgPruefbuchZ.Selected.Rows(0).Cells("IDPruefbuchZ").Text, "", True)
+
             Case "frmPruefbuchZListeMnuPruefbuchZLoeschen"
                 If dgPruefbuchZ.Selected.Rows.Count <> 1 Then
                     MsgBox("Bitte wählen Sie eine Sammlung aus!", MsgBoxStyle.Information)
@@ -235,13 +243,13 @@ Public Class frmPruefbuchZListe
         openPruefbuchZ(e.Row.Cells("IDPruefbuchZ").Text, e.Row.Cells("Bezeichnung").Text)
     End Sub
 
-    Private Sub openPruefbuchZ(ByVal strID As String, ByVal strTitel As String)
+    Private Sub openPruefbuchZ(ByVal strID As String, ByVal strTitel As String, Optional ByVal bolCopy As Boolean = False)
 
         Call MakePruefbuchZSelectionClear()
 
         ' An open editor for the same ID is brought forward instead of opening a second one. New
-        ' entries always get a new window.
-        If strID <> "" Then
+        ' entries and copies always get a new window.
+        If strID <> "" And Not bolCopy Then
             For Each frmact As System.Windows.Forms.Form In Application.OpenForms
                 If frmact.Name = "frmPruefbuchZEingabe" Then
                     Dim frmEingabe As Global.QuadeRex.frmPruefbuchZEingabe
@@ -262,6 +270,7 @@ Public Class frmPruefbuchZListe
         Dim frm As Global.QuadeRex.frmPruefbuchZEingabe
 
         frm = New Global.QuadeRex.frmPruefbuchZEingabe()
+        frm.bolCopy = bolCopy
 
         If strID <> "" Then
             ' Art 2 edits the entry with the given ID; Art 1 creates a new one.

@@ -140,8 +140,8 @@ Public Class ZusatzbuchTests
         Return tim
     End Function
 
-    Private Shared Function EingabeOeffnen(ByVal strID As String, ByVal intArt As Short, Optional ByVal bolCopy As Boolean = False) As frmPruefbuchZEingabe
-        Dim frm As New frmPruefbuchZEingabe With {.aktINTArt = intArt, .aktSTRIDPruefbuchZ = strID, .bolCopy = bolCopy}
+    Private Shared Function EingabeOeffnen(ByVal strID As String, ByVal intArt As Short) As frmPruefbuchZEingabe
+        Dim frm As New frmPruefbuchZEingabe With {.aktINTArt = intArt, .aktSTRIDPruefbuchZ = strID}
         frm.Show()
         Warten(Function() Geladen(frm))
         Return frm
@@ -186,13 +186,25 @@ Public Class ZusatzbuchTests
     <Fact>
     Public Sub KopieIstEinNeuesBuchMitDenGleichenZeilen()
         BuchAnlegen("Q", "Quelle", "Beton C25", "Asphalt")
-        Using frm = EingabeOeffnen("Q", 1, True)
+        aktfrmHaupt = New frmHaupt
+        aktfrmHaupt.Show()
+        aktfrmHaupt.timStart.Stop()
+        Using frmListe As New frmPruefbuchZListe
+            frmListe.Show()
+            Warten(Function() frmListe.dgPruefbuchZ.Rows.Count = 1)
+            frmListe.BringActiveRowIntoView("Q")
+            RibbonKlick(frmListe, "Kopieren")
+        End Using
+        Assert.Empty(lstMeldungen)
+        Dim frmKopie As frmPruefbuchZEingabe = aktfrmHaupt.MdiChildren.OfType(Of frmPruefbuchZEingabe)().Single()
+        Warten(Function() Geladen(frmKopie))
+        Using frm = frmKopie
             ' the copy asks for name and Prüfbuch anew, its rows are all new
             Assert.Equal("", frm.txtBezeichnung.Text)
             Assert.Equal({"Neu", "Neu"}, frm.dgPruefbuchZDaten.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).Select(Function(r) r.Cells("Status").Text))
             frm.txtBezeichnung.Text = "Kopie"
             CType(frm.FindControl("cmbIDPruefbuch"), Infragistics.Win.UltraWinEditors.UltraComboEditor).Value = "PB2"
-            RibbonKlick(frm, "Speichern")
+            RibbonKlick(aktfrmHaupt, "Speichern")
             Assert.NotEqual("Q", frm.aktSTRIDPruefbuchZ)
         End Using
 
