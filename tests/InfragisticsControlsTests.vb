@@ -143,4 +143,18 @@ Public Class InfragisticsControlsTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ZusatzbuchFilterknopfLiegtImMdiFensterAufSeinerSeite()
+        Using frm As New frmHaupt
+            frm.Show()
+            frm.timStart.Stop()
+            ' opened as the list opens it: a maximised MDI child, scaled for AutoScaleBaseSize on load
+            Dim frmZ As New frmPruefbuchZEingabe With {.MdiParent = frm, .aktINTArt = 1}
+            frmZ.Show()
+            frmZ.timStart.Stop()
+            Warten()
+            Assert.InRange(frmZ.butFilter.Right, 1, frmZ.tabDetaildaten.ClientSize.Width)
+        End Using
+    End Sub
+
 End Class

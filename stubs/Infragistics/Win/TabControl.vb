@@ -43,6 +43,23 @@ Namespace Infragistics.Win.UltraWinTabControl
     ''' <summary>The page shown by one tab.</summary>
     Public Class UltraTabPageControl
         Inherits TabPage
+
+        ''' <summary>The page keeps the size its tab control gives it while the form scales (AutoScaleBaseSize):
+        ''' controls anchored right or bottom keep their scaled distance to those edges of the page.</summary>
+        Protected Overrides Sub ScaleCore(ByVal dx As Single, ByVal dy As Single)
+            Dim abstaende = Controls.Cast(Of Control)().ToDictionary(Function(c) c, Function(c) New Size(ClientSize.Width - c.Right, ClientSize.Height - c.Bottom))
+            MyBase.ScaleCore(dx, dy)
+            For Each ctl As Control In abstaende.Keys
+                Dim intRechts As Integer = ClientSize.Width - CInt(abstaende(ctl).Width * dx)
+                Dim intUnten As Integer = ClientSize.Height - CInt(abstaende(ctl).Height * dy)
+                If (ctl.Anchor And AnchorStyles.Right) <> 0 Then
+                    If (ctl.Anchor And AnchorStyles.Left) <> 0 Then ctl.Width = intRechts - ctl.Left Else ctl.Left = intRechts - ctl.Width
+                End If
+                If (ctl.Anchor And AnchorStyles.Bottom) <> 0 Then
+                    If (ctl.Anchor And AnchorStyles.Top) <> 0 Then ctl.Height = intUnten - ctl.Top Else ctl.Top = intUnten - ctl.Height
+                End If
+            Next
+        End Sub
     End Class
 
     ''' <summary>Holds the controls shown on every page (SharedControls).</summary>

@@ -184,6 +184,8 @@ Namespace Infragistics.Win.UltraWinTabbedMdi
                     _intStill -= 1
                 End If
             End If
+            ' Mono lays out and draws the remaining tabs anew only when the strip's size changes
+            _strip.Height += 1 : _strip.Height -= 1
             RaiseEvent TabClosed(Me, New MdiTabEventArgs(tab))
         End Sub
 
