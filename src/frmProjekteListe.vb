@@ -258,6 +258,39 @@ Public Class frmProjekteListe
     End Sub
 
     Private Sub openPrintProjekt(ByVal strID As String, Optional ByVal strTitel As String = "")
+        MakeProjektSelectionClear()
+        ' The project and its rows are read as the editor reads them and printed as its A4 print
+        ' does; a project without rows, like the editor's fully filtered list, prints nothing.
+        Dim structProjekt As ProjektDetail = GetProjekt(strID)
+        If structProjekt.strMeldung <> "" Then
+            MsgBox(structProjekt.strMeldung)
+            Exit Sub
+        End If
+        Dim dtAusgabe As DataTable = structProjekt.dtDatenProjekt
+        If dtAusgabe.Rows.Count = 0 Then Exit Sub
+        ' The report reads the additional-book columns the editor adds to its rows.
+        dtAusgabe.Columns.Add("ZWert", Type.GetType("System.String"))
+        dtAusgabe.Columns.Add("bolZWert", Type.GetType("System.Boolean"))
+
+        Me.Cursor = Cursors.WaitCursor
+        aktfrmHaupt.Cursor = Cursors.WaitCursor
+        Dim frmP As New frmPrint
+        Try
+            frmP.aktBOLSpeichernErlaubt = True
+            frmP.aktBOLDruckenErlaubt = True
+            frmP.ShowInTaskbar = False
+            frmP.StartPosition = FormStartPosition.CenterParent
+            aktfrmHaupt.Enabled = False
+            frmP.Show(Me)
+            Application.DoEvents()
+
+            MakeProjektPruefbuchReport(structProjekt.Projektkennung, GetPruefbuch(structProjekt.IDPruefbuch).Bezeichnung, dtAusgabe, Me, frmP, False)
+        Catch ex As Exception
+            frmP.Dispose()
+            aktfrmHaupt.Enabled = True
+        End Try
+        Me.Cursor = Cursors.Default
+        aktfrmHaupt.Cursor = Cursors.Default
     End Sub
     Private Sub deleteDokument(ByVal intID As String)
         If MsgBox("Wollen Sie das ausgewählte Projekt löschen?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then

@@ -82,6 +82,24 @@ Public Class ProjektTests
         CallPrivate(frm, "MainUltraToolbarsManager_ToolClick", frm, New ToolClickEventArgs(New ButtonTool(strKey)))
     End Sub
 
+    ''' <summary>The list as a child of the main window, its ribbon tab merged into the main ribbon (the main window's start timer, the licence check, is not part of this job).</summary>
+    Private Shared Function ListeImHauptfenster() As frmProjekteListe
+        aktfrmHaupt.Show()
+        aktfrmHaupt.timStart.Stop()
+        Dim frm As New frmProjekteListe With {.MdiParent = aktfrmHaupt}
+        frm.Show()
+        frm.timStart.Stop()
+        frm.PushRibbonGroup()
+        Return frm
+    End Function
+
+    ''' <summary>Clicks the button with that caption in the ribbon drawn in the main window.</summary>
+    Private Shared Sub RibbonKlick(ByVal strText As String)
+        Dim Unterelemente As Func(Of Control, IEnumerable(Of Control)) = Nothing
+        Unterelemente = Function(c) c.Controls.Cast(Of Control).SelectMany(Function(k) Unterelemente(k).Concat({k}))
+        Unterelemente(aktfrmHaupt._frmHaupt_Toolbars_Dock_Area_Top).OfType(Of Button).Single(Function(b) b.Text = strText).PerformClick()
+    End Sub
+
     ''' <summary>The wizard after its file was loaded (what butONLVDatenSuchen does after the file dialog) and, if given, a version picked.</summary>
     Private Shared Function Assistent(ByVal strDatei As String, Optional ByVal strIDPruefbuch As String = "") As frmProjektAssistent
         Dim frm As New frmProjektAssistent
@@ -161,12 +179,8 @@ Public Class ProjektTests
 
     <Fact>
     Public Sub ListeLegtLeeresProjektAnUndLoeschtEs()
-        ' The editor opens as a child of the main window (its start timer, the licence check, is not part of this job).
-        aktfrmHaupt.Show()
-        aktfrmHaupt.timStart.Stop()
-        Using frmListe As New frmProjekteListe
-            frmListe.Show()
-            WerkzeugKlick(frmListe, "frmProjektListeMnuProjektNeu")
+        Using frmListe As frmProjekteListe = ListeImHauptfenster()
+            RibbonKlick("Neu")
             Dim frm As frmProjekteEingabe = aktfrmHaupt.MdiChildren.OfType(Of frmProjekteEingabe)().Single()
             CallPrivate(frm, "timStart_Tick", frm, EventArgs.Empty)
             frm.txtProjektkennung.Text = "Neubau Halle 3"
@@ -191,6 +205,23 @@ Public Class ProjektTests
             End Using
             Assert.Equal(0, frmListe.dgProjekt.Rows.Count)
             Assert.Equal(0, dtProjekte.Rows.Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ListeDrucktDasAusgewaehlteProjektMitSeinenZeilenAufA4()
+        Dim strID As String = ProjektAusAssistent()
+        MakeStart()
+        Using frmListe As frmProjekteListe = ListeImHauptfenster()
+            frmListe.ListFill()
+            frmListe.BringActiveRowIntoView(strID)
+            RibbonKlick("Drucken")
+
+            Dim rep As C1.C1Report.C1Report = Application.OpenForms.OfType(Of frmPrint)().Single().aktC1Report
+            Assert.Equal(Drawing.Printing.PaperKind.A4, rep.Layout.PaperSize)
+            Assert.Equal("LV-17 Schule Nord", rep.Fields("lblProjektkennung").Text)
+            Assert.Equal("Prüfbuch Prüfbuch Fenster", rep.Fields("lblPrüfbuch").Text)
+            Assert.Equal({"05", "05 12 03", "05 12 04 A"}, rep.GetRecords().Select(Function(r) rep.GetFieldText(rep.Fields("fldGesamtnummer"), r)))
         End Using
     End Sub
 
