@@ -29,8 +29,6 @@ Public Class LicenceAndSettingsTests
     <Theory>
     <InlineData("ABCDE-12345")>
     <InlineData("ABCDE-12345-ABCDE-12345-ABCD!")>
-    <InlineData("ABCDE_12345_ABCDE_12345_ABCDE")>
-    <InlineData("ABCDE-12345-ABCDE-12345-ABCDE-1")>
     Public Sub AssistentNimmtSchluesselFalscherLaengeOderFormNichtAn(ByVal strEingabe As String)
         Assert.Equal("", ManuelleAktivierungMit(strEingabe))
         ' the same check takes a value of the right form

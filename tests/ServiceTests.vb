@@ -96,4 +96,30 @@ Public Class ServiceTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub LizenzAssistentZeigtDieAblehnungDesServersFuerEinenSchluesselDerRichtigenForm()
+        Dim lstMeldungen As New List(Of String)
+        Dim fldText As FieldInfo = GetType(Form).Assembly.GetType("System.Windows.Forms.MessageBox+MessageBoxForm").GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
+        Using timMeldungen As New Timer With {.Interval = 50}
+            AddHandler timMeldungen.Tick, Sub()
+                                              For Each frmMsg As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                                  If fldText.DeclaringType.IsInstanceOfType(frmMsg) AndAlso frmMsg.Visible Then
+                                                      lstMeldungen.Add(CStr(fldText.GetValue(frmMsg)))
+                                                      frmMsg.DialogResult = DialogResult.OK
+                                                  End If
+                                              Next
+                                          End Sub
+            timMeldungen.Start()
+            Using frm As New frmLizenzAssistent
+                frm.aktLizenzPur = New clsLizenzPur("", "", "", "", "")
+                ' a value of the key form only (never a licence)
+                frm.txtTab1Lizenzkey.Text = String.Join("-", Enumerable.Repeat("ABCDE", 5))
+                GetType(frmLizenzAssistent).GetMethod("butTab1Weiter_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, New Object() {frm, EventArgs.Empty})
+                Assert.Equal({"Die Lizenz wurde vom RENBEDOR-Server nicht bestätigt. Dieser Server gibt keine Lizenzen frei."}, lstMeldungen)
+                Assert.Equal("", frm.txtTab2Lizenzkey.Text)
+            End Using
+        End Using
+        Assert.False(bolSYSAppLizenzGueltig)
+    End Sub
+
 End Class
