@@ -10,11 +10,12 @@ export RENBEDOR_SERVICE_URL=http://127.0.0.1:8765/RENBEDORPruef.asmx RENBEDOR_GE
 export MONO_IOMAP=all
 runner="$(find "${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3" -name xunit.console.exe -path '*net48*' | head -1)"
 cd tests/bin/Debug
+log="$(mktemp)"
 set +e
-xvfb-run -a mono "$runner" QuadeRex.Tests.dll -noshadow -parallel none 2>&1 | tee /tmp/quaderex-tests.log
+timeout 1800 xvfb-run -a mono "$runner" QuadeRex.Tests.dll -noshadow -parallel none 2>&1 | tee "$log"
 rc=${PIPESTATUS[0]}
 set -e
 # One plain closing line: "N passed, N failed, N skipped".
-grep -oE 'Total: [0-9]+, Errors: [0-9]+, Failed: [0-9]+, Skipped: [0-9]+' /tmp/quaderex-tests.log | tail -1 |
+grep -oE 'Total: [0-9]+, Errors: [0-9]+, Failed: [0-9]+, Skipped: [0-9]+' "$log" | tail -1 |
   awk -F'[:,] *' '{ printf "tests: %d passed, %d failed, %d skipped\n", $2-$4-$6-$8, $4+$6, $8 }'
 exit $rc
