@@ -68,43 +68,43 @@ Partial Public Class frmHaupt
                 End If
 
             Case "mnuRENBEDORHomepage"
-                System.Diagnostics.Process.Start("http://www.pruefverband.example/")
+                MakeProcessStart("http://www.pruefverband.example/")
 
             Case "mnuRENBEDORNewsletter"
-                System.Diagnostics.Process.Start("http://www.pruefverband.example/default.aspx?loc=newsletter")
+                MakeProcessStart("http://www.pruefverband.example/default.aspx?loc=newsletter")
 
             Case "mnuRENBEDORShop"
-                System.Diagnostics.Process.Start("http://www.pruefverband.example/default.aspx?loc=shop")
+                MakeProcessStart("http://www.pruefverband.example/default.aspx?loc=shop")
 
             Case "mnuRENBEDORVeranstaltungen"
-                System.Diagnostics.Process.Start("http://www.pruefverband.example/default.aspx?loc=veranstaltungen")
+                MakeProcessStart("http://www.pruefverband.example/default.aspx?loc=veranstaltungen")
 
             Case "mnuRENBEDORPublikationen"
-                System.Diagnostics.Process.Start("http://www.pruefverband.example/default.aspx?loc=publikationen")
+                MakeProcessStart("http://www.pruefverband.example/default.aspx?loc=publikationen")
 
             Case "butRENBEDORStrassenwesen"
-                System.Diagnostics.Process.Start("http://www.pruefverband.example/default.aspx?loc=rvs")
+                MakeProcessStart("http://www.pruefverband.example/default.aspx?loc=rvs")
 
             Case "butRENBEDOREisenbahnwesen"
-                System.Diagnostics.Process.Start("http://www.pruefverband.example/default.aspx?loc=rve")
+                MakeProcessStart("http://www.pruefverband.example/default.aspx?loc=rve")
 
             Case "butRENBEDORWoerterbuch"
-                System.Diagnostics.Process.Start("http://www.pruefverband.example/default.aspx?loc=woerterbuch")
+                MakeProcessStart("http://www.pruefverband.example/default.aspx?loc=woerterbuch")
 
             Case "butRENBEDORLeistungsbeschreibungen"
-                System.Diagnostics.Process.Start("http://www.pruefverband.example/default.aspx?loc=leistung")
+                MakeProcessStart("http://www.pruefverband.example/default.aspx?loc=leistung")
 
             Case "mnuRENBEDORKontakt"
-                System.Diagnostics.Process.Start("http://www.pruefverband.example/default.aspx?loc=kontakt")
+                MakeProcessStart("http://www.pruefverband.example/default.aspx?loc=kontakt")
 
             Case "mnuRENBEDOROrganisation"
-                System.Diagnostics.Process.Start("http://www.pruefverband.example/default.aspx?loc=organisation")
+                MakeProcessStart("http://www.pruefverband.example/default.aspx?loc=organisation")
 
             Case "mnuRENBEDORSuchen"
-                System.Diagnostics.Process.Start("http://www.pruefverband.example/default.aspx?loc=suchen")
+                MakeProcessStart("http://www.pruefverband.example/default.aspx?loc=suchen")
 
             Case "butRENBEDORAuthentischeInterpretationen"
-                System.Diagnostics.Process.Start("http://www.pruefverband.example/default.aspx?loc=publikationen")
+                MakeProcessStart("http://www.pruefverband.example/default.aspx?loc=publikationen")
 
             Case "mnuProtokolleListe"  'Updateliste
                 openFormShow("frmProtokolleListe")
@@ -153,25 +153,25 @@ Partial Public Class frmHaupt
                 Dim AGBFile As String
                 AGBFile = Application.ExecutablePath
                 AGBFile = System.IO.Path.GetDirectoryName(AGBFile)
-                If File.Exists(AGBFile & "\AGB.pdf") Then
-                    Call MakeFileOpen(AGBFile & "\AGB.pdf")
+                If File.Exists(System.IO.Path.Combine(AGBFile, "AGB.pdf")) Then
+                    Call MakeFileOpen(System.IO.Path.Combine(AGBFile, "AGB.pdf"))
                 End If
 
             Case "mnuHelpGlossar"
                 openFormShowDialogOhne("frmGlossar")
 
             Case "mnuHilfeProblemmeldung senden"
-                System.Diagnostics.Process.Start("mailto:office@pruefverband.example?subject=Prüfbuch%20Problemmeldung")
+                MakeProcessStart("mailto:office@pruefverband.example?subject=Prüfbuch%20Problemmeldung")
 
             Case "mnuHilfeAngebotAbokunden"
-                System.Diagnostics.Process.Start("http://www.pruefverband.example/default.aspx?loc=aboservice")
+                MakeProcessStart("http://www.pruefverband.example/default.aspx?loc=aboservice")
 
             Case "mnuHilfeHilfe"
                 Dim strAppPath As String
                 strAppPath = Application.ExecutablePath
                 strAppPath = System.IO.Path.GetDirectoryName(strAppPath)
-                If File.Exists(strAppPath & "\Hilfe.pdf") Then
-                    Call MakeFileOpen(strAppPath & "\Hilfe.pdf")
+                If File.Exists(System.IO.Path.Combine(strAppPath, "Hilfe.pdf")) Then
+                    Call MakeFileOpen(System.IO.Path.Combine(strAppPath, "Hilfe.pdf"))
                 End If
 
             Case "mnuHelpInfo"
@@ -605,9 +605,6 @@ Partial Public Class frmHaupt
 
         Try
             SetFormStart()
-
-            System.Windows.Forms.Application.Exit()
-            System.Windows.Forms.Application.ExitThread()
 
         Catch ex As Exception
 

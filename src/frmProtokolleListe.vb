@@ -392,7 +392,7 @@ Public Class frmProtokolleListe
                     If File.Exists(System.IO.Path.Combine(fbd.SelectedPath, drAktuell.Item("Dateiname").ToString)) = True Then
                         ' Opens the copy, not the stored file, with the program Windows associates
                         ' with its type.
-                        Process.Start(IO.Path.Combine(fbd.SelectedPath, drAktuell.Item("Dateiname").ToString))
+                        MakeProcessStart(IO.Path.Combine(fbd.SelectedPath, drAktuell.Item("Dateiname").ToString))
 
                     Else
                         MessageBox.Show("Das Protokoll konnte nicht kopiert werden.", "Protokolle", MessageBoxButtons.OK, MessageBoxIcon.Error)

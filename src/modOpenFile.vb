@@ -56,4 +56,13 @@ Module modOpenFile
 
     End Sub
 
+    'Link, Mail oder Datei öffnen; scheitert der Start, bleibt das Programm mit einer Meldung offen
+    Public Sub MakeProcessStart(ByVal strZiel As String)
+        Try
+            Process.Start(strZiel)
+        Catch ex As Exception
+            MessageBox.Show("""" & strZiel & """ konnte nicht geöffnet werden!", "Öffnen", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End Try
+    End Sub
+
 End Module

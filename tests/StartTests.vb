@@ -3,7 +3,8 @@ Imports QuadeRex
 
 ''' <summary>
 ''' The program's start: frmHaupt writes both databases on first start, reads the licence state and,
-''' with no valid licence, opens the licence wizard and leaves only the Lizenz, RENBEDOR and Info tabs.
+''' with no valid licence, opens the licence wizard and leaves only the Lizenz, RENBEDOR and Info tabs;
+''' closing it saves its place once. Settings.xml is the program's own file: kept and put back.
 ''' </summary>
 <Collection("Settings.xml")>
 Public Class StartTests
@@ -12,8 +13,11 @@ Public Class StartTests
     Private ReadOnly strOrdner As String = Path.Combine(Path.GetTempPath(), "QuadeRexStart" & Guid.NewGuid().ToString("N"))
     Private ReadOnly strAlt() As String = {strSYSDBPfad, strSYSDBUserPfad, strConnectionRead, strConnectionWrite, strConnectionUserRead, strConnectionUserWrite}
     Private ReadOnly frmHauptAlt As frmHaupt = aktfrmHaupt
+    Private ReadOnly strSettingsFile As String = GetSettingsFile()
+    Private ReadOnly bytSettingsAlt As Byte() = If(File.Exists(strSettingsFile), File.ReadAllBytes(strSettingsFile), Nothing)
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        If bytSettingsAlt IsNot Nothing Then File.WriteAllBytes(strSettingsFile, bytSettingsAlt)
         aktfrmHaupt = frmHauptAlt
         strSYSDBPfad = strAlt(0) : strSYSDBUserPfad = strAlt(1)
         strConnectionRead = strAlt(2) : strConnectionWrite = strAlt(3)
@@ -54,6 +58,15 @@ Public Class StartTests
                 Assert.False(bolSYSAppLizenzGueltig)
                 Assert.Equal({"Lizenz", "RENBEDOR", "Info"}, frm.MainUltraToolbarsManager.Ribbon.Tabs.Where(Function(t) t.Visible).Select(Function(t) t.Key))
                 Assert.Equal(0, dtPruefbuch.Rows.Count)
+
+                ' closing the main window saves its place once and ends there (no Application.Exit loop)
+                Dim intSchliessen As Integer = 0
+                AddHandler frm.FormClosing, Sub() intSchliessen += 1
+                frm.Bounds = New Rectangle(40, 30, 900, 700)
+                frm.Close()
+                Assert.Equal(1, intSchliessen)
+                Dim objAllgemein As ALLGEMEIN = SettingsLaden().ALLGEMEIN
+                Assert.Equal(New Rectangle(40, 30, 900, 700), New Rectangle(objAllgemein.FormLeft, objAllgemein.FormTop, objAllgemein.FormWidth, objAllgemein.FormHeight))
             End Using
         End Using
     End Sub
