@@ -235,6 +235,7 @@ Partial Public Class frmProjekteEingabe
             DatenlesenPruefbuchZusatz(strIDPruefbuchZ)
             MergeDatenZusatz()
             ListfillProjektDaten()
+            MakeProjektDatenSelectionClear()
             myConnUserData.Close()
             myConnUserData.Dispose()
         End If
@@ -307,6 +308,8 @@ Partial Public Class frmProjekteEingabe
             myConnData.Close()
             myConnData.Dispose()
             MainUltraToolbarsManager.Tools("frmProjektEingabeMnuProjektSpeichern").SharedProps.Enabled = False
+            ' Nur zum Aktualisieren des vorhergehenden Dialogs
+            bolAktGeaendert = True
             bolAufbau = False
         End If
     End Sub

@@ -93,11 +93,22 @@ Public Class ProjektTests
         Return frm
     End Function
 
+    ''' <summary>The editor as the list's Bearbeiten opens it for that project: a child of the main window, its ribbon tab merged, after its start timer read the project.</summary>
+    Private Shared Function EditorAusListe(ByVal frmListe As frmProjekteListe, ByVal strIDProjekt As String) As frmProjekteEingabe
+        frmListe.ListFill()
+        frmListe.BringActiveRowIntoView(strIDProjekt)
+        WerkzeugKlick(frmListe, "frmProjektListeMnuProjektBearbeiten")
+        Dim frm As frmProjekteEingabe = aktfrmHaupt.MdiChildren.OfType(Of frmProjekteEingabe)().Single()
+        CallPrivate(frm, "timStart_Tick", frm, EventArgs.Empty)
+        frm.PushRibbonGroup()
+        Return frm
+    End Function
+
     ''' <summary>Clicks the button with that caption in the ribbon drawn in the main window.</summary>
     Private Shared Sub RibbonKlick(ByVal strText As String)
         Dim Unterelemente As Func(Of Control, IEnumerable(Of Control)) = Nothing
         Unterelemente = Function(c) c.Controls.Cast(Of Control).SelectMany(Function(k) Unterelemente(k).Concat({k}))
-        Unterelemente(aktfrmHaupt._frmHaupt_Toolbars_Dock_Area_Top).OfType(Of Button).Single(Function(b) b.Text = strText).PerformClick()
+        Unterelemente(aktfrmHaupt._frmHaupt_Toolbars_Dock_Area_Top).OfType(Of Button).Single(Function(b) b.Text.Replace(vbLf, " ") = strText).PerformClick()
     End Sub
 
     ''' <summary>The wizard after its file was loaded (what butONLVDatenSuchen does after the file dialog) and, if given, a version picked.</summary>
@@ -243,6 +254,7 @@ Public Class ProjektTests
             DirectCast(Privat(frm, "cmSIDPruefbuchZ"), Infragistics.Win.UltraWinEditors.UltraComboEditor).Value = "Z1"
             Assert.Contains("Z|04|B|Zusatz Drehbeschlag", Gridzeilen(frm))
             Assert.Equal(4, frm.dgProjektDaten.Rows.Count)
+            Assert.Equal("Datensätze: 4", frm.lblDatensaetze.Text)
             WerkzeugKlick(frm, "frmProjektEingabeMnuProjektSpeichern")
         End Using
 
@@ -257,12 +269,14 @@ Public Class ProjektTests
 
     <Fact>
     Public Sub EditorDrucktNurDieGefiltertenZeilenAufA3()
-        Using frm As frmProjekteEingabe = Editor(ProjektAusAssistent())
+        Dim strID As String = ProjektAusAssistent()
+        MakeStart()
+        Using frmListe As frmProjekteListe = ListeImHauptfenster(), frm As frmProjekteEingabe = EditorAusListe(frmListe, strID)
             frm.butFilter.Checked = True
             Dim dgv As DataGridView = DirectCast(frm.dgProjektDaten.Controls(0), DataGridView)
             ' Typed into the filter row's Prüfgut cell.
             dgv(dgv.Columns("Pruefgut").Index, 0).Value = "beschlag"
-            WerkzeugKlick(frm, "frmProjektEingabeMnuProjektDruckenA3")
+            RibbonKlick("Drucken Tabelle")
 
             Dim rep As C1.C1Report.C1Report = Application.OpenForms.OfType(Of frmPrint)().Single().aktC1Report
             Assert.Equal(Drawing.Printing.PaperKind.A3, rep.Layout.PaperSize)
@@ -273,17 +287,36 @@ Public Class ProjektTests
     <Fact>
     Public Sub PruefbuchWechselBehaeltDasProjektUndErsetztSeineZeilen()
         Dim strID As String = ProjektAusAssistent()
-        Using frm As New frmProjektAssistentChange With {.aktSTRIDProjekt = strID}
-            frm.Show()
-            ' What its first activation does (a display without window manager activates no dialog).
-            CallPrivate(frm, "frmProjektAssistentChange_Activated", frm, EventArgs.Empty)
-            Assert.Equal("LV-17 Schule Nord", frm.txtProjektkennung.Text)
-            Dim cmb = DirectCast(Privat(frm, "cmbIDPruefbuch"), Infragistics.Win.UltraWinEditors.UltraComboEditor)
+        SqlAusfuehren("UPDATE staProjekte SET Projektkennung = ? WHERE IDProjekt = ?", "Umbenannt", strID)
+        MakeStart()
+        Dim strKennung As String = Nothing, strAngeboten() As String = Nothing, bolGeaendert As Boolean
+        Using frmListe As frmProjekteListe = ListeImHauptfenster()
+            Dim frm As frmProjekteEingabe = EditorAusListe(frmListe, strID)
+            Using tim As New Timer With {.Interval = 100}
+                ' answers the book-change dialog the editor's tool opens: picks the other version, Weiter
+                AddHandler tim.Tick, Sub()
+                                         Dim frmChange As frmProjektAssistentChange = Application.OpenForms.OfType(Of frmProjektAssistentChange)().FirstOrDefault()
+                                         If frmChange Is Nothing OrElse Not frmChange.Visible Then Exit Sub
+                                         tim.Stop()
+                                         ' What its first activation does (a display without window manager activates no dialog).
+                                         CallPrivate(frmChange, "frmProjektAssistentChange_Activated", frmChange, EventArgs.Empty)
+                                         strKennung = frmChange.txtProjektkennung.Text
+                                         Dim cmb = DirectCast(Privat(frmChange, "cmbIDPruefbuch"), Infragistics.Win.UltraWinEditors.UltraComboEditor)
+                                         strAngeboten = DirectCast(cmb.DataSource, DataView).Cast(Of DataRowView).Select(Function(r) r("IDPruefbuch").ToString).ToArray
+                                         cmb.Value = "PB2"
+                                         frmChange.butWeiter.PerformClick()
+                                         bolGeaendert = frmChange.aktBOLGeaendert
+                                     End Sub
+                tim.Start()
+                WerkzeugKlick(frm, "frmProjektEingabeMnuProjektPruefbuchTauschen")
+            End Using
+            Assert.Equal("Umbenannt", strKennung)
             ' Only the other version of the book is offered.
-            Assert.Equal({"", "PB2"}, DirectCast(cmb.DataSource, DataView).Cast(Of DataRowView).Select(Function(r) r("IDPruefbuch").ToString))
-            cmb.Value = "PB2"
-            frm.butWeiter.PerformClick()
-            Assert.True(frm.aktBOLGeaendert)
+            Assert.Equal({"", "PB2"}, strAngeboten)
+            Assert.True(bolGeaendert)
+            ' Closed after the change, the editor has the list read anew: the name from the LV stands there.
+            frm.Close()
+            Assert.Equal("LV-17 Schule Nord", frmListe.dgProjekt.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).Single().Cells("Projektkennung").Text)
         End Using
 
         Dim projekt = GetProjekt(strID)

@@ -5,13 +5,28 @@ Public Class ResourceTests
 
     <Fact>
     Public Sub GlossarZeigtDenSpaltenaufbau()
-        Using frm As New frmGlossar
-            frm.Show()
-            Application.DoEvents()
-            Assert.Contains("Kurzbeschreibung des Spaltenaufbaus", frm.rtfLizenz.Text)
-            Assert.Contains("Prüfgut", frm.rtfLizenz.Text)
-            Assert.NotNull(frm.Icon)
+        Dim strText As String = Nothing, icoGlossar As Icon = Nothing
+        Using frmH As New frmHaupt, tim As New Timer With {.Interval = 50}
+            frmH.Show()
+            frmH.timStart.Stop()
+            ' reads and closes the glossary that Info -> Glossar opens as a dialog
+            AddHandler tim.Tick, Sub()
+                                     Dim frm As frmGlossar = Application.OpenForms.OfType(Of frmGlossar)().FirstOrDefault()
+                                     If frm Is Nothing OrElse Not frm.Visible Then Exit Sub
+                                     tim.Stop()
+                                     strText = frm.rtfLizenz.Text
+                                     icoGlossar = frm.Icon
+                                     frm.Close()
+                                 End Sub
+            tim.Start()
+            frmH.MainUltraToolbarsManager.Ribbon.SelectedTab = frmH.MainUltraToolbarsManager.Ribbon.Tabs("Info")
+            Dim Unterelemente As Func(Of Control, IEnumerable(Of Control)) = Nothing
+            Unterelemente = Function(c) c.Controls.Cast(Of Control).SelectMany(Function(k) Unterelemente(k).Concat({k}))
+            Unterelemente(frmH._frmHaupt_Toolbars_Dock_Area_Top).OfType(Of Button).Single(Function(b) b.Text = "Glossar").PerformClick()
         End Using
+        Assert.Contains("Kurzbeschreibung des Spaltenaufbaus", strText)
+        Assert.Contains("Prüfgut", strText)
+        Assert.NotNull(icoGlossar)
     End Sub
 
     <Fact>
