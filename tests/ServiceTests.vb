@@ -69,6 +69,8 @@ Public Class ServiceTests
             Loop
             Assert.Equal("Update", frm.aktLizenzPur.Status)
             Assert.Equal(CLng(tForm.GetField("dblSYSFileSize", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(frm)), New FileInfo(strZiel).Length)
+            ' the file the main window then starts is a program: a managed executable with an entry point
+            Assert.NotNull(Assembly.ReflectionOnlyLoadFrom(strZiel).EntryPoint)
         End Using
         File.Delete(strZiel)
     End Sub

@@ -15,6 +15,12 @@ port=${1:-8765}
 url="http://127.0.0.1:$port/RENBEDORPruef.asmx"
 dotnet build QuadeRexService.vbproj -nodeReuse:false -v q -nologo >/dev/null
 dotnet build Host/QuadeRexServiceHost.vbproj -nodeReuse:false -v q -nologo >/dev/null
+# the update file: Update/ (a stand-in for the installer) built with the version and name of Versionen.xml
+version=$(sed -n 's:.*<strPruefVersion>\(.*\)</strPruefVersion>.*:\1:p' App_Data/Versionen.xml | head -1)
+datei=$(sed -n 's:.*<strDatei>\(.*\)</strDatei>.*:\1:p' App_Data/Versionen.xml | head -1)
+dotnet build Update/RENBEDORPruefUpdate.vbproj -nodeReuse:false -v q -nologo -p:InformationalVersion="$version" >/dev/null
+mkdir -p App_Data/Updates
+cp Update/bin/RENBEDORPruefUpdate.exe "App_Data/Updates/$datei"
 nohup mono bin/QuadeRexServiceHost.exe . "$port" >host.log 2>&1 &
 echo $! >host.pid
 for i in $(seq 1 60); do
