@@ -38,8 +38,11 @@ Public Class SettingsManager
     Dim xs As XmlSerializer = New XmlSerializer(GetType(Settings))
     ' Throws if the file does not exist, so callers must make sure it is there first.
     Dim fs As Stream = File.Open(fileName, FileMode.Open, FileAccess.Read)
-    Load = CType(xs.Deserialize(fs), Settings)
-    fs.Close()
+    Try
+      Load = CType(xs.Deserialize(fs), Settings)
+    Finally
+      fs.Close()
+    End Try
   End Function
 
   Public Function GetSpecialFolder(ByVal folderID As String) As String
