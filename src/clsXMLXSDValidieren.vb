@@ -122,11 +122,13 @@ Public Class clsXMLXSDValidieren
         c_InOrdnung = True
         ' The empty loop reads to the end, because validation events fire only as nodes are read.
         ' The flag must be True before this, since the callback can only set it to False.
-        While objXmlValidatingReader.Read()
-        End While
-
-        'Close the Reader
-        objXmlValidatingReader.Close()
+        Try
+            While objXmlValidatingReader.Read()
+            End While
+        Finally
+            'Close the Reader
+            objXmlValidatingReader.Close()
+        End Try
 
         Return c_InOrdnung
 
@@ -187,9 +189,9 @@ Public Class clsXMLXSDValidieren
             ' Parse and compile errors are reported through the callback, which clears the flag
             ' instead of throwing.
             objXSD = XmlSchema.Read(xmlFile, AddressOf ValidationCallBack)
-            objXSD.Compile(AddressOf ValidationCallBack)
+            If Not IsNothing(objXSD) Then objXSD.Compile(AddressOf ValidationCallBack)
         Finally
-            xmlFile.Close()
+            If Not IsNothing(xmlFile) Then xmlFile.Close()
         End Try
 
         Return c_InOrdnung
@@ -209,7 +211,7 @@ Public Class clsXMLXSDValidieren
         c_InOrdnung = True
         Try
             objXSD = XmlSchema.Read(xsdOutStream, AddressOf ValidationCallBack)
-            objXSD.Compile(AddressOf ValidationCallBack)
+            If Not IsNothing(objXSD) Then objXSD.Compile(AddressOf ValidationCallBack)
         Finally
             xsdOutStream.Close()
             xsdOutStream.Dispose()
@@ -386,7 +388,7 @@ Public Class clsXMLXSDValidieren
 
         Try
             ' When a declaration is present it is the first child and its Name is "xml". Without
-            ' one, encoding and namespace stay empty.
+            ' one, encoding stays empty.
             objMSXMLDocCHildNode = objMSXMLDoc.FirstChild
             Select Case objMSXMLDocCHildNode.Name.ToLower()
                 Case "xml"
@@ -397,15 +399,16 @@ Public Class clsXMLXSDValidieren
                     End If
                     If Not IsNothing(objMSXMLDocCHildNode.NextSibling) Then
                         Dim aktNode2 As XmlNode
-                        aktNode2 = objMSXMLDocCHildNode.NextSibling
+                        aktNode2 = objMSXMLDoc.DocumentElement
                         If Not IsNothing(aktNode2) Then
-                            ' The namespace is taken from whatever node directly follows the
-                            ' declaration. A comment or DOCTYPE there yields an empty string, not
-                            ' the root's namespace.
+                            ' The namespace is taken from the root element.
                             strThisNamespaceuri = aktNode2.NamespaceURI
                         End If
                     End If
                 Case Else
+                    If Not IsNothing(objMSXMLDoc.DocumentElement) Then
+                        strThisNamespaceuri = objMSXMLDoc.DocumentElement.NamespaceURI
+                    End If
             End Select
         Catch ex As Exception
             writertbox("XML-Dokument Lesefehler: " + ex.Message)
@@ -422,8 +425,10 @@ Public Class clsXMLXSDValidieren
             'Bytes mit dem angegebenen Encoding in String umwandeln
             c_XMLDocumentText = System.Text.Encoding.GetEncoding(strEncoding).GetString(xmlByteArray)
         Else
-            'kein Encoding, nimm utf-8, ist Standard
-            c_XMLDocumentText = System.Text.Encoding.UTF8.GetString(xmlByteArray)
+            'kein Encoding, nimm utf-8, ist Standard, sofern kein BOM etwas anderes angibt
+            Using objTextReader As New StreamReader(New MemoryStream(xmlByteArray), System.Text.Encoding.UTF8, True)
+                c_XMLDocumentText = objTextReader.ReadToEnd()
+            End Using
         End If
 
         MakeXMLDocumentTextFromBase64 = c_InOrdnung
