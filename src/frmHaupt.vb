@@ -429,6 +429,8 @@ Partial Public Class frmHaupt
 
         Catch ex As Exception
 
+            MessageBox.Show("Beim Starten der Anwendung ist ein Fehler aufgetreten:" & vbCrLf & vbCrLf & ex.Message, "Fehler beim Starten", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            bolFirsttime = False
         End Try
         Me.ResumeLayout()
 
