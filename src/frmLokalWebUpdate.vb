@@ -187,7 +187,7 @@ Public Class frmLokalWebUpdate
         Catch ex As Exception
             MsgBox("Die Verbindung mit dem RENBEDOR-Service konnte nicht hergestellt werden." + vbNewLine + vbNewLine + "Falls Sie einen Proxy-Server verwenden, überprüfen Sie bitte die Daten unter Menü/Daten/Proxy Einstellungen.", MsgBoxStyle.Critical)
             Cursor = Cursors.Default
-            aktQuadeRex.Dispose()
+            If aktQuadeRex IsNot Nothing Then aktQuadeRex.Dispose()
             txtLog.Text = Now() & " Die Verbindung mit dem RENBEDOR-Service konnte nicht hergestellt werden." & vbNewLine & txtLog.Text
             pgbGesamt.Text = ""
 
@@ -270,6 +270,7 @@ Public Class frmLokalWebUpdate
                 intCopyPgbDetailFileMaximum = 0
 
                 Call UpdateWebStart(Me, bgwCopyThread, bolNeueDaten)
+                If bgwCopyThread.CancellationPending Then e.Cancel = True
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
                 bolCopyFehler = True
@@ -307,6 +308,10 @@ Public Class frmLokalWebUpdate
             butBeenden.Appearance.Image = My.Resources.picCloseWindow32
         ElseIf e.Error IsNot Nothing Then
             strLog = "Operation Error " & e.Error.Message
+            butBeenden.Text = "Beenden"
+            butBeenden.Appearance.Image = My.Resources.picCloseWindow32
+        ElseIf bolCopyFehler Then
+            strLog = "Operation Error"
             butBeenden.Text = "Beenden"
             butBeenden.Appearance.Image = My.Resources.picCloseWindow32
         Else
