@@ -45,6 +45,7 @@ Public Class frmProjektAssistent
     ''' </summary>
     Private strXMLONLVDatenBase64 As String = ""
     Private strONLVNamespaceUri As String = ""
+    Private strXMLONLVDatenBase64Datei As String = ""
     Private c_XMLXSDValidieren As New clsXMLXSDValidieren
 
     Private aktProjektDetail As modProjektDaten.ProjektDetail
@@ -181,6 +182,7 @@ Public Class frmProjektAssistent
             Me.Refresh()
             '
             strXMLONLVDatenBase64 = modXMLBase64LoadSave.LoadFileToBase64(openFileDialog.FileName)
+            strXMLONLVDatenBase64Datei = strXMLONLVDatenBase64
 
             ' FindPruefbuch reads strXMLONLVDatenBase64, so the file must be loaded first.
             FindPruefbuch()
@@ -361,6 +363,14 @@ Public Class frmProjektAssistent
             txtTab1Meldung.Text = strMeldung
             Me.Cursor = Cursors.Default
             Exit Sub
+        End If
+        ' After an earlier choice the validator and file text were released, so both are rebuilt
+        ' from the loaded file.
+        If IsNothing(c_XMLXSDValidieren) Then
+            c_XMLXSDValidieren = New clsXMLXSDValidieren
+            strXMLONLVDatenBase64 = strXMLONLVDatenBase64Datei
+            c_XMLXSDValidieren.MakeXMLDocumentTextFromBase64(strXMLONLVDatenBase64)
+            strONLVNamespaceUri = c_XMLXSDValidieren.XMLNamespaceUri
         End If
         'Konfdatei validieren
         If c_XMLXSDValidieren.validateXML(strXMLONLVDatenBase64, v_PruefbuchDetail.ONLVSchemaBase64) Then
@@ -680,8 +690,9 @@ Public Class frmProjektAssistent
 
             ' Position rows are written only when both the export positions and the book rows were
             ' read. Otherwise only the project row is stored.
+            bolRueckgabe = True
             If Not IsNothing(aktProjektDetail.dtDatenExport) AndAlso Not IsNothing(aktProjektDetail.dtDatenPruefbuch) Then
-                DatenschreibenProjektDaten(myConnUserData)
+                bolRueckgabe = DatenschreibenProjektDaten(myConnUserData)
             End If
 
         Catch ex As Exception
@@ -692,7 +703,6 @@ Public Class frmProjektAssistent
         myConnUserData.Close()
         myConnUserData.Dispose()
 
-        bolRueckgabe = True
 
         Return bolRueckgabe
         '
@@ -881,6 +891,7 @@ Public Class frmProjektAssistent
             builder.Dispose()
             myDataAdapter.Dispose()
             dtCheck.Dispose()
+            bolRueckgabe = True
 
         Catch ex As Exception
 
@@ -888,7 +899,6 @@ Public Class frmProjektAssistent
 
         End Try
 
-        bolRueckgabe = True
         Return bolRueckgabe
 
     End Function
