@@ -186,6 +186,8 @@ Partial Public Class frmProjekteEingabe
                 MsgBox("Bitte tragen Sie eine Bezeichnung ein!", MsgBoxStyle.Critical)
                 txtProjektkennung.Focus()
                 ' An empty project name returns False and nothing is written.
+                myConnUserData.Close()
+                myConnUserData.Dispose()
                 Exit Function
             End If
 
@@ -236,11 +238,13 @@ Partial Public Class frmProjekteEingabe
             daUpdate.Dispose()
         Catch ex As Exception
             MsgBox(ex.Message)
+            myConnUserData.Close()
+            myConnUserData.Dispose()
+            Exit Function
         End Try
         myConnUserData.Close()
         myConnUserData.Dispose()
-        ' This is also reached after the catch, so True means the method finished, not that the
-        ' header was written.
+        ' This is reached only when the header was written without an error.
         Datenschreiben = True
     End Function
 
@@ -531,9 +535,9 @@ Partial Public Class frmProjekteEingabe
 
         Catch ex As Exception
             MsgBox(ex.Message)
+            Exit Function
         End Try
-        ' This line is reached after the catch too. True only means the method ran to the end, not
-        ' that every row was saved.
+        ' This line is reached only when every row was saved without an error.
         DatenschreibenProjektDaten = True
     End Function
 
