@@ -64,6 +64,9 @@ Partial Public Class frmProjekteEingabe
                     myConnUserData.Open()
                 Catch ex As Exception
                     MsgBox(ex.Message)
+                    aktfrmHaupt.Enabled = True
+                    Me.ResumeLayout()
+                    bolAufbau = False
                     Me.Close()
                     Exit Sub
                 End Try
@@ -72,6 +75,9 @@ Partial Public Class frmProjekteEingabe
                     myConnData.Open()
                 Catch ex As Exception
                     MsgBox(ex.Message)
+                    aktfrmHaupt.Enabled = True
+                    Me.ResumeLayout()
+                    bolAufbau = False
                     Me.Close()
                     Exit Sub
                 End Try
@@ -90,6 +96,8 @@ Partial Public Class frmProjekteEingabe
                 MainUltraToolbarsManager.Tools("frmProjektEingabeMnuProjektSpeichern").SharedProps.Enabled = False
             Catch ex As Exception
                 MsgBox(ex.Message)
+                If myConnData IsNot Nothing Then myConnData.Dispose()
+                If myConnUserData IsNot Nothing Then myConnUserData.Dispose()
             End Try
             Me.Enabled = True
             Me.Refresh()
@@ -256,7 +264,9 @@ Partial Public Class frmProjekteEingabe
         aktForm.StartPosition = FormStartPosition.CenterParent
         aktForm.ShowDialog()
         ' The grid is reloaded only if the dialog reports a change for this same project.
-        If aktForm.aktBOLGeaendert = True And aktForm.aktSTRIDProjekt = strIDProjekt Then
+        Dim bolNeuLaden As Boolean = (aktForm.aktBOLGeaendert = True And aktForm.aktSTRIDProjekt = strIDProjekt)
+        aktForm.Dispose()
+        If bolNeuLaden Then
             ' While bolAufbau is set, edits made by the reload do not turn fields red or enable
             ' Save.
             bolAufbau = True
@@ -286,6 +296,9 @@ Partial Public Class frmProjekteEingabe
                 myConnData.Open()
             Catch ex As Exception
                 MsgBox(ex.Message)
+                myConnUserData.Close()
+                myConnUserData.Dispose()
+                bolAufbau = False
                 Me.Close()
                 Exit Sub
             End Try
@@ -498,10 +511,10 @@ Partial Public Class frmProjekteEingabe
                     ' No is the default button. Yes opens the file with the program associated
                     ' with its extension.
                     If MessageBox.Show("Der Export wurde erfolgreich durchgeführt!" & vbNewLine & vbNewLine & "Wollen Sie die Datei öffnen?", "Excel Export", MessageBoxButtons.YesNo, MessageBoxIcon.Information, MessageBoxDefaultButton.Button2, MessageBoxOptions.DefaultDesktopOnly, False) = DialogResult.Yes Then
-                        System.Diagnostics.Process.Start(strFileName)
+                        MakeProcessStart(strFileName)
                     End If
                 Catch ex As Exception
-                    MsgBox("Die Datei konnte nicht erstellt werden, da Sie verwendet wird")
+                    MsgBox(ex.Message)
                 End Try
             End If
         End If
