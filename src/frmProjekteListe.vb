@@ -105,6 +105,10 @@ Public Class frmProjekteListe
         Dim strSelect As String = ""
         Dim dvDataView As DataView
 
+        If Not Me.chkAlleDaten.Checked AndAlso Me.txtBezeichnung.Text <> "" Then
+            strSelect = "Projektkennung LIKE '%" & EscapeLikeWert(Me.txtBezeichnung.Text) & "%'"
+        End If
+
         dvDataView = New DataView(dtProjekte)
         dvDataView.Sort = "Projektkennung"
 
@@ -122,6 +126,20 @@ Public Class frmProjekteListe
         Me.lblDatensätze.Text = "Prüfbuch: " & dvDataView.Count.ToString
 
     End Sub
+    Private Function EscapeLikeWert(ByVal strWert As String) As String
+        Dim sb As New System.Text.StringBuilder
+        For Each c As Char In strWert
+            Select Case c
+                Case "["c, "]"c, "*"c, "%"c
+                    sb.Append("[").Append(c).Append("]")
+                Case "'"c
+                    sb.Append("''")
+                Case Else
+                    sb.Append(c)
+            End Select
+        Next
+        Return sb.ToString()
+    End Function
     ''' <summary>
     ''' The selection is cleared first, so at most the one matching row ends up selected. If no row
     ''' matches the ID, the grid is left with nothing selected.
@@ -217,6 +235,8 @@ Public Class frmProjekteListe
             ' The new project is selected in the reloaded list before its editor opens.
             BringActiveRowIntoView(aktstrIDProjekt)
             openProjekt(aktstrIDProjekt, aktstrProjekt)
+        Else
+            frmAssi.Dispose()
         End If
 
     End Sub
