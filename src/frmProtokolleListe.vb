@@ -88,8 +88,8 @@ Public Class frmProtokolleListe
         dsOrdner.Tables("dtOrdner").Columns.Add(New DataColumn("Aenderung", Type.GetType("System.String")))
         dsOrdner.Tables("dtOrdner").Columns.Add(New DataColumn("Pfad", Type.GetType("System.String")))
         dsOrdner.Tables("dtOrdner").DefaultView.Sort = "Dateiname, Endung"
-        ' Any error while listing the folder is swallowed. The table keeps the rows added so far
-        ' and may stay empty.
+        ' Any error while listing the folder is shown to the user. The table keeps the rows added
+        ' so far and may stay empty.
         Try
             Dim newRow As DataRow
             Dim objDir As New DirectoryInfo(strSYSDirectoryProtokolle)
@@ -123,7 +123,7 @@ Public Class frmProtokolleListe
 
 
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
 
     End Sub
