@@ -142,11 +142,13 @@ Public Class frmPruefbuchListe
         sqlString = sqlString & " WHERE (nAktiv IS NULL OR nAktiv = 0)"
         sqlString = sqlString & " ORDER BY Bezeichnung, GueltigAb DESC"
 
-        adoDAList = New OleDbDataAdapter(sqlString, myConnData)
-        adoDAList.Fill(dsListFill, "staPruefbuch")
-
-        myConnData.Close()
-        myConnData.Dispose()
+        Try
+            adoDAList = New OleDbDataAdapter(sqlString, myConnData)
+            adoDAList.Fill(dsListFill, "staPruefbuch")
+        Finally
+            myConnData.Close()
+            myConnData.Dispose()
+        End Try
 
         ' Same order as the query: by title, then the newest GueltigAb first within the same
         ' title.
