@@ -65,6 +65,7 @@ Public Class frmPruefbuchUpdate
 
         If Me.BackgroundWorker1.IsBusy Then
             Me.BackgroundWorker1.CancelAsync()
+            If bolUpdateInProgess Then e.Cancel = True
         End If
 
     End Sub
@@ -129,7 +130,7 @@ Public Class frmPruefbuchUpdate
             butAbbruch.Visible = True
             pgbDetail.Visible = False
             butWeiter.Visible = False
-            objServerObjekt.Dispose()
+            If objServerObjekt IsNot Nothing Then objServerObjekt.Dispose()
             Me.Cursor = Cursors.Default
             Exit Sub
 
@@ -365,6 +366,16 @@ Public Class frmPruefbuchUpdate
 
     End Sub
 
+    Private Sub ServerproblemAnzeigen()
+        lblNachrichten.Text = "Es ist ein Serverproblem aufgetreten!" & vbNewLine & vbNewLine & "Das Update kann nicht durchgeführt werden!"
+        bolUpdateAble = False
+        bolUpdateInProgess = False
+        butAbbruch.Visible = False
+        butWeiter.Visible = True
+        butProxy.Visible = False
+        pgbDetail.Visible = False
+    End Sub
+
     Private Sub BackgroundWorker1_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
 
         Dim request As System.Net.HttpWebRequest
@@ -427,15 +438,9 @@ Public Class frmPruefbuchUpdate
 
             response = DirectCast(request.GetResponse, System.Net.HttpWebResponse)
         Catch ex As Exception
-            lblNachrichten.Text = "Es ist ein Serverproblem aufgetreten!" & vbNewLine & vbNewLine & "Das Update kann nicht durchgeführt werden!"
-            bolUpdateAble = False
-            bolUpdateInProgess = False
-            butAbbruch.Visible = False
-            butWeiter.Visible = True
-            butProxy.Visible = False
-            pgbDetail.Visible = False
             Dim mySafeCall As New DownloadCompleteSafe(AddressOf DownloadComplete)
             Me.Invoke(mySafeCall, True) ' true for cancelled = true
+            Me.Invoke(New MethodInvoker(AddressOf ServerproblemAnzeigen))
             Exit Sub
         End Try
 
@@ -455,6 +460,7 @@ Public Class frmPruefbuchUpdate
 
         Dim iTimesSpeedUpdate As Long = 0
 
+        Try
         Do While True
 
             'Check if the BackgroundWorker has received a CancelAsync request
@@ -469,7 +475,7 @@ Public Class frmPruefbuchUpdate
                0, data.Length)
             DownloadedBytes = DownloadedBytes + bytesRead
 
-            Percent = CLng(Math.Round((DownloadedBytes * 100) / len))
+            If len > 0 Then Percent = CLng(Math.Round((DownloadedBytes * 100) / len)) Else Percent = 0
 
             Me.Invoke(mySafeCallText, New Object() {len, DownloadedBytes, Percent, speed})
             If bytesRead = 0 Then
@@ -489,9 +495,10 @@ Public Class frmPruefbuchUpdate
             End If
 
         Loop
-
-        response.GetResponseStream().Close()
-        newFile.Close()
+        Finally
+            response.Close()
+            newFile.Close()
+        End Try
 
         If BackgroundWorker1.CancellationPending = True Then
             File.Delete(Path.Combine(strTempPath, modGlobals.strSYSUpdateDatei))
@@ -499,7 +506,8 @@ Public Class frmPruefbuchUpdate
             Dim mySafeCall As New DownloadCompleteSafe(AddressOf DownloadComplete)
             Me.Invoke(mySafeCall, True) ' true for cancelled = true
             aktLizenzPur.Status = "Close"
-            Me.Close()
+            Me.Invoke(New MethodInvoker(AddressOf Me.Close))
+            Exit Sub
         End If
 
         'Let the worker know we're complete, must be invoked since we're accessing a GUI control
