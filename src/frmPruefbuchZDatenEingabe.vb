@@ -270,6 +270,13 @@ Public Class frmPruefbuchZDatenEingabe
             rowAkt.EndEdit()
         Catch ex As Exception
             MsgBox(ex.Message)
+            If rowAkt IsNot Nothing Then
+                rowAkt.CancelEdit()
+                If intArt = 1 AndAlso rowAkt.RowState <> DataRowState.Detached Then
+                    dsPruefbuchZDaten.Tables("staPruefbuchZDaten").Rows.Remove(rowAkt)
+                End If
+            End If
+            Exit Function
         End Try
         Datenschreiben = True
     End Function
