@@ -826,6 +826,8 @@ Public Class frmPruefbuchZEingabe
             If txtBezeichnung.Text = "" Then
                 MsgBox("Bitte tragen Sie eine Bezeichnung ein!", MsgBoxStyle.Critical)
                 Me.txtBezeichnung.Focus()
+                myConnUserData.Close()
+                myConnUserData.Dispose()
                 Exit Function
             End If
 
@@ -835,6 +837,8 @@ Public Class frmPruefbuchZEingabe
                 If Me.cmbIDPruefbuch.Text = "" Then
                     MsgBox("Bitte wählen sie eine Prüfbuch aus!", MsgBoxStyle.Critical)
                     Me.cmbIDPruefbuch.Focus()
+                    myConnUserData.Close()
+                    myConnUserData.Dispose()
                     Exit Function
                 End If
             End If
@@ -895,9 +899,16 @@ Public Class frmPruefbuchZEingabe
             objAdapter.Dispose()
 
             ' Projektdetails
-            DatenschreibenPruefbuchZDaten()
+            If Not DatenschreibenPruefbuchZDaten() Then
+                myConnUserData.Close()
+                myConnUserData.Dispose()
+                Exit Function
+            End If
         Catch ex As Exception
             MsgBox(ex.Message)
+            myConnUserData.Close()
+            myConnUserData.Dispose()
+            Exit Function
         End Try
         myConnUserData.Close()
         myConnUserData.Dispose()
@@ -1141,6 +1152,7 @@ Public Class frmPruefbuchZEingabe
             Next
         Catch ex As Exception
             MsgBox(ex.Message)
+            Exit Function
         Finally
         End Try
         DatenschreibenPruefbuchZDaten = True
