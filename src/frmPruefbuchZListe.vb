@@ -144,10 +144,13 @@ Public Class frmPruefbuchZListe
         strSQL &= " ORDER BY Bezeichnung"
 
         cmd = New OleDbDataAdapter(strSQL, myConnUserData)
-        cmd.Fill(dsListFill, "staPruefbuchZ")
-
-        myConnUserData.Close()
-        myConnUserData.Dispose()
+        Try
+            cmd.Fill(dsListFill, "staPruefbuchZ")
+        Finally
+            cmd.Dispose()
+            myConnUserData.Close()
+            myConnUserData.Dispose()
+        End Try
 
         ' Pruefbuch is not a database column. It is filled from dtPruefbuch by ID, and stays
         ' DBNull when IDPruefbuch is empty or has no match.
