@@ -9,7 +9,7 @@ Module modForm
     Public Sub OpenForm(ByVal strFormName As String, ByVal frmAktuell As Form)
 
         If FormIsLoaded(strFormName, frmAktuell) = False Then
-            Dim frmTemp As New Form
+            Dim frmTemp As Form = CreateNamedForm(strFormName)
             Select Case strFormName
                 Case Else
 
@@ -24,6 +24,17 @@ Module modForm
         End If
 
     End Sub
+
+    Private Function CreateNamedForm(ByVal strFormName As String) As Form
+        For Each t As Type In System.Reflection.Assembly.GetExecutingAssembly().GetTypes()
+            If t.Name = strFormName AndAlso GetType(Form).IsAssignableFrom(t) AndAlso Not t.IsAbstract Then
+                Return CType(Activator.CreateInstance(t), Form)
+            End If
+        Next
+        Dim frm As New Form
+        frm.Name = strFormName
+        Return frm
+    End Function
 
     ''' <summary>Check ob Form geöffnet ist</summary>
     ''' <remarks>strFormname mit Name der Form <br/>
