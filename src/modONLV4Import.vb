@@ -182,6 +182,7 @@ Module modONLV4Import
     Private Sub MakeHGDaten(ByRef myDocument As XmlDocument, ByRef aktNodeList As XmlNodeList, ByRef dsONLV4 As DataSet, ByVal strIDProjekte As String, ByVal strNamespaceName As String)
         Dim aktNodeList1 As XmlNodeList
         For Each aktNode As XmlNode In aktNodeList
+            aktNodeList1 = Nothing
             ' A GUID is drawn for every child node, including skipped ones. It becomes a key only
             ' when the row is written.
             Dim strIDProjekteHG As String = System.Guid.NewGuid.ToString
@@ -245,7 +246,7 @@ Module modONLV4Import
                     ' The parent row is added before recursing, so in every table a parent
                     ' precedes its children. Each child row carries strIDProjekteHG as its parent
                     ' id.
-                    MakeOGDaten(myDocument, aktNodeList1, dsONLV4, strIDProjekteHG, strNamespaceName)
+                    If Not IsNothing(aktNodeList1) Then MakeOGDaten(myDocument, aktNodeList1, dsONLV4, strIDProjekteHG, strNamespaceName)
                 End If
 
 
@@ -259,6 +260,7 @@ Module modONLV4Import
     Private Sub MakeOGDaten(ByRef myDocument As XmlDocument, ByRef aktHGNodeList As XmlNodeList, ByRef dsONLV4 As DataSet, ByVal strIDProjekteHG As String, ByVal strNamespaceName As String)
         Dim aktNodeList1 As XmlNodeList
         For Each aktNode As XmlNode In aktHGNodeList
+            aktNodeList1 = Nothing
             Dim strIDProjekteOG As String = System.Guid.NewGuid.ToString
             Dim strOGNr As String = ""
             Dim strOGUeberschrift As String = ""
@@ -304,7 +306,7 @@ Module modONLV4Import
                     OGrow("OGUeberschrift") = System.Web.HttpUtility.HtmlDecode(strOGUeberschrift)
                     OGrow("OGVorbemerkung") = strOGVorbemerkung
                     dsONLV4.Tables("staProjekteOG").Rows.Add(OGrow)
-                    MakeLGDaten(myDocument, aktNodeList1, dsONLV4, strIDProjekteOG, strNamespaceName)
+                    If Not IsNothing(aktNodeList1) Then MakeLGDaten(myDocument, aktNodeList1, dsONLV4, strIDProjekteOG, strNamespaceName)
                 End If
             End If
         Next
@@ -316,6 +318,7 @@ Module modONLV4Import
     Private Sub MakeLGDaten(ByRef myDocument As XmlDocument, ByRef aktOGNodeList As XmlNodeList, ByRef dsONLV4 As DataSet, ByVal strIDProjekteOG As String, ByVal strNamespaceName As String)
         Dim aktNodeList2 As XmlNodeList
         For Each aktNode As XmlNode In aktOGNodeList
+            aktNodeList2 = Nothing
             Dim strIDProjekteLG As String = System.Guid.NewGuid.ToString
             Dim strLGNr As String = ""
             Dim strLGUeberschrift As String = ""
@@ -361,7 +364,7 @@ Module modONLV4Import
                     LGrow("LGUeberschrift") = System.Web.HttpUtility.HtmlDecode(strLGUeberschrift)
                     LGrow("LGVorbemerkung") = strLGVorbemerkung
                     dsONLV4.Tables("staProjekteLG").Rows.Add(LGrow)
-                    MakeULGDaten(myDocument, aktNodeList2, dsONLV4, strIDProjekteLG, strNamespaceName)
+                    If Not IsNothing(aktNodeList2) Then MakeULGDaten(myDocument, aktNodeList2, dsONLV4, strIDProjekteLG, strNamespaceName)
                 End If
             End If
         Next
@@ -373,6 +376,7 @@ Module modONLV4Import
     Private Sub MakeULGDaten(ByRef myDocument As XmlDocument, ByRef aktLGNodeList As XmlNodeList, ByRef dsONLV4 As DataSet, ByVal strIDProjekteLG As String, ByVal strNamespaceName As String)
         Dim aktNodeList3 As XmlNodeList
         For Each aktNode As XmlNode In aktLGNodeList
+            aktNodeList3 = Nothing
             Dim strIDProjekteULG As String = System.Guid.NewGuid.ToString
             Dim strULGNr As String = ""
             Dim strULGUeberschrift As String = ""
@@ -424,7 +428,7 @@ Module modONLV4Import
                     ULGrow("ULGVorbemerkung") = strULGVorbemerkung
                     ULGrow("ULGHerkunftskennzeichen") = strULGHerkunftskennzeichen
                     dsONLV4.Tables("staProjekteULG").Rows.Add(ULGrow)
-                    MakeULGPosDaten(myDocument, aktNodeList3, dsONLV4, strIDProjekteULG, strNamespaceName)
+                    If Not IsNothing(aktNodeList3) Then MakeULGPosDaten(myDocument, aktNodeList3, dsONLV4, strIDProjekteULG, strNamespaceName)
                 End If
             End If
         Next
