@@ -45,9 +45,16 @@ Module modOpenFile
         lngPosition = InStr(1, strCommand, "%1")
 
         If lngPosition > 0 Then
-            strCommand = strCommand.Substring(0, lngPosition - 1)
-            strCommand = Replace(strCommand, """", "")
-            strCommand = """" & Trim(strCommand) & """ "
+            strCommand = Trim(strCommand.Substring(0, lngPosition - 1))
+            If strCommand.EndsWith("""") AndAlso (Len(strCommand) - Len(Replace(strCommand, """", ""))) Mod 2 = 1 Then
+                strCommand = Trim(strCommand.Substring(0, strCommand.Length - 1))
+            End If
+            If Not strCommand.StartsWith("""") Then
+                lngPosition = InStr(1, strCommand, ".exe", CompareMethod.Text)
+                If lngPosition = 0 Then lngPosition = strCommand.Length - 3
+                strCommand = """" & strCommand.Substring(0, lngPosition + 3) & """" & strCommand.Substring(lngPosition + 3)
+            End If
+            strCommand = strCommand & " "
         End If
 
         strCommand = strCommand & " """ & strFile & """"
