@@ -32,88 +32,91 @@ Module modPrint
             MyStream = MyAssembly.GetManifestResourceStream("QuadeRex.renbedor1.xml")
         End If
 
-        ' Adding the column fails if dtAkt already has it, so each table can pass through here
-        ' only once.
-        dtAkt.Columns.Add("Gesamtnummer", Type.GetType("System.String"))
-        dtAkt.AcceptChanges()
+        Try
+            ' Adding the column fails if dtAkt already has it, so each table can pass through here
+            ' only once.
+            dtAkt.Columns.Add("Gesamtnummer", Type.GetType("System.String"))
+            dtAkt.AcceptChanges()
 
-        For Each drAkt In dtAkt.Rows
-            strLG = ""
-            strULG = ""
-            strPosNr = ""
-            strFPos = ""
-            strGesNr = ""
+            For Each drAkt In dtAkt.Rows
+                strLG = ""
+                strULG = ""
+                strPosNr = ""
+                strFPos = ""
+                strGesNr = ""
 
-            If Not IsDBNull(drAkt("LG")) Then
-                strLG = drAkt("LG").ToString
-            End If
+                If Not IsDBNull(drAkt("LG")) Then
+                    strLG = drAkt("LG").ToString
+                End If
 
-            If Not IsDBNull(drAkt("ULG")) Then
-                strULG = drAkt("ULG").ToString
-            End If
+                If Not IsDBNull(drAkt("ULG")) Then
+                    strULG = drAkt("ULG").ToString
+                End If
 
-            If Not IsDBNull(drAkt("Pos")) Then
-                strPosNr = drAkt("Pos").ToString
-            End If
+                If Not IsDBNull(drAkt("Pos")) Then
+                    strPosNr = drAkt("Pos").ToString
+                End If
 
-            If Not IsDBNull(drAkt("FPos")) Then
-                strFPos = drAkt("FPos").ToString
-            End If
+                If Not IsDBNull(drAkt("FPos")) Then
+                    strFPos = drAkt("FPos").ToString
+                End If
 
-            ' The prefix is added only when a label exists, e.g. HG 3 with "Fenster" gives "HG 3
-            ' Fenster". Running this twice on the same row would add it again.
-            If Not drAkt("HGBezeichnung").ToString = "" Then drAkt("HGBezeichnung") = "HG " & drAkt("HG") & " " & drAkt("HGBezeichnung")
-            If Not drAkt("OGBezeichnung").ToString = "" Then drAkt("OGBezeichnung") = "OG " & drAkt("OG") & " " & drAkt("OGBezeichnung")
+                ' The prefix is added only when a label exists, e.g. HG 3 with "Fenster" gives "HG 3
+                ' Fenster". Running this twice on the same row would add it again.
+                If Not drAkt("HGBezeichnung").ToString = "" Then drAkt("HGBezeichnung") = "HG " & drAkt("HG") & " " & drAkt("HGBezeichnung")
+                If Not drAkt("OGBezeichnung").ToString = "" Then drAkt("OGBezeichnung") = "OG " & drAkt("OG") & " " & drAkt("OGBezeichnung")
 
-            ' Each group code is padded to two digits and keeps only the last two, e.g. "5" gives
-            ' "05" and "123" gives "23". FPos is added unpadded. LG 5, ULG 12, Pos 3 and FPos "a"
-            ' give "05 12 03 a".
-            If strLG.Length > 0 Then
-                strLG = "00" & strLG
-                strLG = strLG.Substring(strLG.Length - 2, 2)
-                strGesNr = strGesNr & strLG & " "
-            End If
+                ' Each group code is padded to two digits and keeps only the last two, e.g. "5" gives
+                ' "05" and "123" gives "23". FPos is added unpadded. LG 5, ULG 12, Pos 3 and FPos "a"
+                ' give "05 12 03 a".
+                If strLG.Length > 0 Then
+                    strLG = "00" & strLG
+                    strLG = strLG.Substring(strLG.Length - 2, 2)
+                    strGesNr = strGesNr & strLG & " "
+                End If
 
-            If strULG.Length > 0 Then
-                strULG = "00" & strULG
-                strULG = strULG.Substring(strULG.Length - 2, 2)
-                strGesNr = strGesNr & strULG & " "
-            End If
+                If strULG.Length > 0 Then
+                    strULG = "00" & strULG
+                    strULG = strULG.Substring(strULG.Length - 2, 2)
+                    strGesNr = strGesNr & strULG & " "
+                End If
 
-            If strPosNr.Length > 0 Then
-                strPosNr = "00" & strPosNr
-                strPosNr = strPosNr.Substring(strPosNr.Length - 2, 2)
-                strGesNr = strGesNr & strPosNr & " "
-            End If
+                If strPosNr.Length > 0 Then
+                    strPosNr = "00" & strPosNr
+                    strPosNr = strPosNr.Substring(strPosNr.Length - 2, 2)
+                    strGesNr = strGesNr & strPosNr & " "
+                End If
 
-            If strFPos.Length > 0 Then
-                strGesNr = strGesNr & strFPos & " "
-            End If
+                If strFPos.Length > 0 Then
+                    strGesNr = strGesNr & strFPos & " "
+                End If
 
-            ' This drops the trailing space. When every part is empty the number stays "".
-            If strGesNr.Length > 1 Then strGesNr = strGesNr.Substring(0, strGesNr.Length - 1)
+                ' This drops the trailing space. When every part is empty the number stays "".
+                If strGesNr.Length > 1 Then strGesNr = strGesNr.Substring(0, strGesNr.Length - 1)
 
-            drAkt("Gesamtnummer") = strGesNr
+                drAkt("Gesamtnummer") = strGesNr
 
-            ' Any non-empty value becomes the same label text. Ordering uses the separate bolZWert
-            ' column.
-            If Not drAkt("ZWert").ToString = "" Then
-                drAkt("ZWert") = "Zusatzprüfung"
-            End If
-        Next
+                ' Any non-empty value becomes the same label text. Ordering uses the separate bolZWert
+                ' column.
+                If Not drAkt("ZWert").ToString = "" Then
+                    drAkt("ZWert") = "Zusatzprüfung"
+                End If
+            Next
 
-        dtAkt.AcceptChanges()
-        dtAkt.DefaultView.Sort = "HG, OG, LG, ULG, Pos, FPos, LGULFPos, bolZWert"
-        dtAkt.AcceptChanges()
-        dvAkt = dtAkt.DefaultView
-        ' The report reads the rows in this view's order.
-        dvAkt.Sort = "HG, OG, LG, ULG, Pos, FPos, LGULFPos, bolZWert"
+            dtAkt.AcceptChanges()
+            dtAkt.DefaultView.Sort = "HG, OG, LG, ULG, Pos, FPos, LGULFPos, bolZWert"
+            dtAkt.AcceptChanges()
+            dvAkt = dtAkt.DefaultView
+            ' The report reads the rows in this view's order.
+            dvAkt.Sort = "HG, OG, LG, ULG, Pos, FPos, LGULFPos, bolZWert"
 
-        ' Dokument laden 
-        MyXmlDoc = New Xml.XmlDocument
-        MyXmlDoc.Load(MyStream)
-        ' The stream can be released here because the document already holds its content.
-        MyStream.Dispose()
+            ' Dokument laden 
+            MyXmlDoc = New Xml.XmlDocument
+            MyXmlDoc.Load(MyStream)
+        Finally
+            ' The stream is released here; once loaded, the document already holds its content.
+            If MyStream IsNot Nothing Then MyStream.Dispose()
+        End Try
         MyAssembly = Nothing
 
         ' Create a C1Report
