@@ -54,12 +54,16 @@ Module modUpdatePruefbuchClientAbgleich
         ' DataSet is a reference type, so the tables filled below land directly in the caller's
         ' DataSet.
         dsUpdate = dsClientDaten
-        Call WritePruefbuch()
-        Call WritePruefbuchDaten()
-        ' Both reads share the open connection, so it is closed only after the second table has
-        ' been filled.
-        myConnData.Close()
-        myConnData.Dispose()
+        Try
+            Dim strFehlerPruefbuch As String = WritePruefbuch()
+            Dim strFehlerDaten As String = WritePruefbuchDaten()
+            GetUpdatePruefbuchClientDaten = (strFehlerPruefbuch Is Nothing AndAlso strFehlerDaten Is Nothing)
+        Finally
+            ' Both reads share the open connection, so it is closed only after the second table has
+            ' been filled.
+            myConnData.Close()
+            myConnData.Dispose()
+        End Try
     End Function
     '****************************************************************************
     'Beschreibung: Write Pruefbuch
@@ -89,8 +93,9 @@ Module modUpdatePruefbuchClientAbgleich
             adData.Fill(dsUpdate, "staPruefbuch")
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "RENBEDOR Prüfbuch")
+            WritePruefbuch = ex.Message
         Finally
-            adData.Dispose()
+            If adData IsNot Nothing Then adData.Dispose()
             cmdData.Dispose()
         End Try
     End Function
@@ -127,8 +132,9 @@ Module modUpdatePruefbuchClientAbgleich
             adData.Fill(dsUpdate, "staPruefbuchDaten")
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "RENBEDOR Pruefbuch")
+            WritePruefbuchDaten = ex.Message
         Finally
-            adData.Dispose()
+            If adData IsNot Nothing Then adData.Dispose()
             cmdData.Dispose()
         End Try
     End Function
