@@ -54,6 +54,7 @@ Module modUpdatePruefbuchServerClientSchreiben
                     myConnData.Dispose()
                     Exit Function
                 End If
+                WriteUpdatePruefbuchServerClient = True
                 myConnData.Close()
 
             Catch eOleDb As Exception
@@ -126,6 +127,7 @@ Module modUpdatePruefbuchServerClientSchreiben
                         myAdapterPruefbuch.Fill(tblPruefbuch)
                     Catch eOleDb As Exception
                         MsgBox(eOleDb.Message, MsgBoxStyle.Critical, "RENBEDOR Prüfbuch")
+                        Throw
                     Finally
                         myAdapterPruefbuch.Dispose()
                         myCommandPruefbuch.Dispose()
@@ -280,6 +282,7 @@ Module modUpdatePruefbuchServerClientSchreiben
                         myAdapterPruefbuchDaten.Fill(tblPruefbuchDaten)
                     Catch eOleDb As Exception
                         MsgBox(eOleDb.Message, MsgBoxStyle.Critical, "RENBEDOR Prüfbuch")
+                        Throw
                     Finally
                         myAdapterPruefbuchDaten.Dispose()
                         myCommandPruefbuchDaten.Dispose()
