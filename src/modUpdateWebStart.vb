@@ -314,7 +314,7 @@ Module modUpdateWebStart
          frmAktLokalWebUpdate.intCopyPgbDetailValue = 0
          Try
             objSpeckData.UpdateEnde(strUpdateID, modCryptString.strClientInfoEncrypt("NEIN"), modCryptString.strClientInfoEncrypt(strMeldung))
-         Finally
+         Catch
 
          End Try
          ' bolCopyFehler is set only for exceptions. A rejected licence or a server message ends
