@@ -13,12 +13,12 @@ Module modXMLBase64LoadSave
             Return bytes
         End If
         Try
-            Dim fstream As FileStream = File.OpenRead(strFilePath)
-            bytes = New Byte(CInt(fstream.Length - 1)) {}
-            fstream.Read(bytes, 0, bytes.Length)
-            fstream.Close()
-            fstream.Dispose()
+            Using fstream As FileStream = File.OpenRead(strFilePath)
+                bytes = New Byte(CInt(fstream.Length - 1)) {}
+                fstream.Read(bytes, 0, bytes.Length)
+            End Using
         Catch ex As Exception
+            bytes = Nothing
         End Try
         Return bytes
     End Function
@@ -32,12 +32,11 @@ Module modXMLBase64LoadSave
             Return strBase64
         End If
         Try
-            Dim fstream As FileStream = File.OpenRead(strFilePath)
-            Dim bytes As Byte() = New Byte(CInt(fstream.Length - 1)) {}
-            fstream.Read(bytes, 0, bytes.Length)
-            fstream.Close()
-            fstream.Dispose()
-            strBase64 = Convert.ToBase64String(bytes)
+            Using fstream As FileStream = File.OpenRead(strFilePath)
+                Dim bytes As Byte() = New Byte(CInt(fstream.Length - 1)) {}
+                fstream.Read(bytes, 0, bytes.Length)
+                strBase64 = Convert.ToBase64String(bytes)
+            End Using
         Catch ex As Exception
         End Try
         LoadFileToBase64 = strBase64
