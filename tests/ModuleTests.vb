@@ -65,6 +65,18 @@ Public Class ModuleTests
     End Sub
 
     <Fact>
+    Public Sub ONLVImportNimmtUnterlagengruppenOhnePositionenOhneFremdePositionen()
+        Dim strUeberschrift As String = "<ulg nr=""{0}""><ulg-eigenschaften><ueberschrift>Nur Überschrift</ueberschrift></ulg-eigenschaften></ulg>"
+        Dim doc As New XmlDocument
+        doc.LoadXml(strONLV.Replace("<ulg nr=""12"">", String.Format(strUeberschrift, "11") & "<ulg nr=""12"">").Replace("</ulg></ulg-liste>", "</ulg>" & String.Format(strUeberschrift, "13") & "</ulg-liste>"))
+        Dim ds As New DataSet
+        ONLV4Import(ds, doc, "P1")
+        Assert.Equal({"11", "12", "13"}, ds.Tables("staProjekteULG").Rows.Cast(Of DataRow).Select(Function(r) r("ULGNr")))
+        Dim pos As DataRow = ds.Tables("staProjekteULGPos").Rows.Cast(Of DataRow).Single()
+        Assert.Equal(ds.Tables("staProjekteULG").Rows(1)("IDProjekteULG"), pos("IDProjekteULG"))
+    End Sub
+
+    <Fact>
     Public Sub ONLVImportOhneXmlDeklarationBleibtLeer()
         Dim doc As New XmlDocument
         doc.LoadXml(strONLV.Substring(strONLV.IndexOf("<onlv>")))

@@ -115,7 +115,9 @@ Public Class ProjektTests
     Private Shared Function Assistent(ByVal strDatei As String, Optional ByVal strIDPruefbuch As String = "") As frmProjektAssistent
         Dim frm As New frmProjektAssistent
         frm.Show()
-        GetType(frmProjektAssistent).GetField("strXMLONLVDatenBase64", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(frm, LoadTextToBase64(strDatei))
+        For Each strFeld In {"strXMLONLVDatenBase64", "strXMLONLVDatenBase64Datei"}
+            GetType(frmProjektAssistent).GetField(strFeld, BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(frm, LoadTextToBase64(strDatei))
+        Next
         CallPrivate(frm, "FindPruefbuch")
         If strIDPruefbuch <> "" Then DirectCast(Privat(frm, "cmbIDPruefbuch"), Infragistics.Win.UltraWinEditors.UltraComboEditor).Value = strIDPruefbuch
         Return frm
@@ -185,6 +187,34 @@ Public Class ProjektTests
         Using frm As frmProjektAssistent = Assistent(strONLV.Replace("urn:quaderex:test:onlv", "urn:quaderex:test:anderes"))
             Assert.Contains("Es wurde KEIN gültiges Prüfbuch in den Daten gefunden werden!", frm.txtTab1Meldung.Text)
             Assert.False(frm.lblIDPruefbuch.Visible)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AssistentNimmtNachEinerVersionEineAndere()
+        Using frm As frmProjektAssistent = Assistent(strONLV, "PB1")
+            DirectCast(Privat(frm, "cmbIDPruefbuch"), Infragistics.Win.UltraWinEditors.UltraComboEditor).Value = "PB2"
+            frm.butWeiter.PerformClick()
+            Assert.Equal({"05|12|03||Flügel neu geprüft"}, Zeilen(GetProjekt(frm.aktSTRIDProjekt).dtDatenProjekt))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AssistentFindetDasPruefbuchAuchMitKommentarVorDemWurzelelement()
+        Using frm As frmProjektAssistent = Assistent(strONLV.Replace("<onlv ", "<!-- Export -->" & vbLf & "<onlv "), "PB1")
+            Assert.True(frm.butWeiter.Visible)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ListeFiltertNachDerEingegebenenBezeichnung()
+        SqlAusfuehren("INSERT INTO staProjekte (IDProjekt, IDPruefbuch, Projektkennung) VALUES ('P1', 'PB1', 'Schule Nord')")
+        SqlAusfuehren("INSERT INTO staProjekte (IDProjekt, IDPruefbuch, Projektkennung) VALUES ('P2', 'PB1', 'Halle Süd')")
+        MakeStart()
+        Using frmListe As frmProjekteListe = ListeImHauptfenster()
+            frmListe.txtBezeichnung.Text = "nord"
+            CallPrivate(frmListe, "txt_KeyPress", frmListe.txtBezeichnung, New KeyPressEventArgs(ChrW(13)))
+            Assert.Equal({"Schule Nord"}, frmListe.dgProjekt.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).Select(Function(r) r.Cells("Projektkennung").Text))
         End Using
     End Sub
 
