@@ -35,7 +35,7 @@ Public Class frmPruefbuchUpdate
 
     End Sub
 
-    Private Sub frmReaderUpdate_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
+    Private Sub frmPruefbuchUpdate_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
 
     End Sub
 
@@ -49,19 +49,19 @@ Public Class frmPruefbuchUpdate
             Me.Refresh()
             System.Windows.Forms.Application.DoEvents()
 
-            ReaderVersionDatenlesen()
+            PruefVersionDatenlesen()
         End If
 
     End Sub
 
-    Private Sub frmReaderUpdate_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPruefbuchUpdate_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Me.timStart.Enabled = True
         Me.timStart.Start()
 
     End Sub
 
-    Private Sub frmReaderUpdate_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmPruefbuchUpdate_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
         If Me.BackgroundWorker1.IsBusy Then
             Me.BackgroundWorker1.CancelAsync()
@@ -108,7 +108,7 @@ Public Class frmPruefbuchUpdate
 
     End Sub
 
-    Private Sub ReaderVersionDatenlesen()
+    Private Sub PruefVersionDatenlesen()
 
         Me.Cursor = Cursors.WaitCursor
         Dim objServerObjekt As QuadeRex

@@ -58,7 +58,7 @@ Public Class ServiceTests
             frm.aktLizenzPur = New clsLizenzPur("", "", "", "", "")
             Dim h As IntPtr = frm.Handle ' for the worker's Invoke
             Dim tForm As Type = GetType(frmPruefbuchUpdate)
-            tForm.GetMethod("ReaderVersionDatenlesen", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, Nothing)
+            tForm.GetMethod("PruefVersionDatenlesen", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, Nothing)
             Assert.Contains("Es ist eine neuere Version des RENBEDOR Prüfbuches vorhanden (1.0.03)", frm.lblNachrichten.Text)
 
             tForm.GetMethod("butWeiter_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, New Object() {frm, EventArgs.Empty})
