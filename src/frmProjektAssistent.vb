@@ -136,8 +136,8 @@ Public Class frmProjektAssistent
     '********** Event: **********
     '
     '     Name:            Click
-    '     Object:          butONLVSchemaSuchen
-    '     Caller:          Me.butONLVSchemaSuchen
+    '     Object:          butONLVDatenSuchen
+    '     Caller:          Me.butONLVDatenSuchen
     '
     '     Parameters
     '     Sender (button)
@@ -151,7 +151,7 @@ Public Class frmProjektAssistent
     '
     '     Date      By      Reason
     '______________________________________________________________________________
-    Private Sub butONLVSchemaSuchen_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles butONLVDatenSuchen.Click
+    Private Sub butONLVDatenSuchen_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles butONLVDatenSuchen.Click
         Dim openFileDialog As OpenFileDialog
         Dim strFileName As String = ""
         '

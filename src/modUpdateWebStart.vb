@@ -113,7 +113,7 @@ Module modUpdateWebStart
       '----------------------------------------------------------------------------------------------
       'Nun wird die Serverabfrage durchgeführt
       '===============================================================================================
-      Dim objSpeckData As QuadeRex
+      Dim objServerObjekt As QuadeRex
       Dim strUpdateID As String = ""
       Dim strMeldung As String = ""
       frmAktLokalWebUpdate.strCopyTxtLogText = Now & " Updateabfrage wird gestartet" & vbNewLine & frmAktLokalWebUpdate.strCopyTxtLogText
@@ -136,7 +136,7 @@ Module modUpdateWebStart
          System.Windows.Forms.Application.DoEvents() 'Ansonsten wird die Form erst nach Beendigung des Threads akt
 
          'Hier wird die Verbindung aufgenommen
-         objSpeckData = New QuadeRex
+         objServerObjekt = New QuadeRex
 
          'Clientinfo werden ermittelt========================================================================
          Dim objDataSetClient As New System.Data.DataSet
@@ -148,14 +148,14 @@ Module modUpdateWebStart
          objDataSetClient.Tables.Item("ClientInfo").Columns.Add("Inhalt", System.Type.GetType("System.String"))
          MakeOperatingSystemInformation(objDataSetClient.Tables.Item("ClientInfo"))
          Dim objTran As UpdateWebServStart
-         objTran = objSpeckData.UpdateStart(strName, strOrt, strMachineID, strLicenseKey, strRegistrierkey, strFreischaltKey, objDataSetClient)
+         objTran = objServerObjekt.UpdateStart(strName, strOrt, strMachineID, strLicenseKey, strRegistrierkey, strFreischaltKey, objDataSetClient)
          ' strUpdateID ties every later UpdateEnde call to this server session. If UpdateStart
          ' throws, it stays empty and the error path reports with "".
          strUpdateID = objTran.strIntern
          objDataSetClient.Dispose()
 
          Dim dblCheckVersion As Double
-         dblCheckVersion = objSpeckData.CheckSoftware(3)
+         dblCheckVersion = objServerObjekt.CheckSoftware(3)
          ' A version of 0 or less skips the comparison, so the update continues. Only a strictly
          ' higher server version than dblSoftwareVersion stops it.
          If dblCheckVersion > 0 Then
@@ -169,10 +169,10 @@ Module modUpdateWebStart
                ' Every end path reports one status to UpdateEnde, encrypted with
                ' strClientInfoEncrypt. The statuses are "JA" after writing, "LEER" for no updates,
                ' "NEIN" for server messages, version or errors, and "ABBRUCH" on cancellation.
-               objSpeckData.UpdateEnde(strUpdateID, strClientInfoEncrypt("NEIN"), strClientInfoEncrypt(strMeldung))
+               objServerObjekt.UpdateEnde(strUpdateID, strClientInfoEncrypt("NEIN"), strClientInfoEncrypt(strMeldung))
                bgwCopyThread.ReportProgress(0) 'Ausgabe in das Textfeld der Form
                System.Windows.Forms.Application.DoEvents() 'Ansonsten wird die Form erst nach Beendigung des Threads akt
-               objSpeckData.Dispose()
+               objServerObjekt.Dispose()
                Exit Function
             End If
          End If
@@ -181,14 +181,14 @@ Module modUpdateWebStart
          ' untouched and do not call ReportProgress.
          If bgwCopyThread.CancellationPending Then 'Prüfung auf Abbruch
             strMeldung = Now & " Abbruch" & vbNewLine & frmAktLokalWebUpdate.strCopyTxtLogText
-            objSpeckData.UpdateEnde(strUpdateID, modCryptString.strClientInfoEncrypt("ABBRUCH"), modCryptString.strClientInfoEncrypt(strMeldung))
+            objServerObjekt.UpdateEnde(strUpdateID, modCryptString.strClientInfoEncrypt("ABBRUCH"), modCryptString.strClientInfoEncrypt(strMeldung))
             Exit Function
          End If
 
          'Mit dieser WebMethode wird geprüft, ob die Lizenz freigeschaltet wurde und benötigte Parameter abgefragt
          'CheckLizenzDetail
          Dim objCheckAppLizenz As CheckAppLizenzDetail
-         objCheckAppLizenz = objSpeckData.CheckAppLizenz(strName, strOrt, strMachineID, strLicenseKey, strRegistrierkey, strFreischaltKey)
+         objCheckAppLizenz = objServerObjekt.CheckAppLizenz(strName, strOrt, strMachineID, strLicenseKey, strRegistrierkey, strFreischaltKey)
          ' A non-empty server message means the licence was not approved on the server. The
          ' message is logged between blank lines, and the fetch is skipped.
          If objCheckAppLizenz.strMeldung <> "" Then
@@ -201,7 +201,7 @@ Module modUpdateWebStart
             frmAktLokalWebUpdate.intCopyPgbGesamtValue = 5
             frmAktLokalWebUpdate.strCopyPgbDetailText = ""
             frmAktLokalWebUpdate.intCopyPgbDetailValue = 0
-            objSpeckData.UpdateEnde(strUpdateID, modCryptString.strClientInfoEncrypt("NEIN"), modCryptString.strClientInfoEncrypt(strMeldung))
+            objServerObjekt.UpdateEnde(strUpdateID, modCryptString.strClientInfoEncrypt("NEIN"), modCryptString.strClientInfoEncrypt(strMeldung))
             bgwCopyThread.ReportProgress(0) 'Ausgabe in das Textfeld der Form
             System.Windows.Forms.Application.DoEvents() 'Ansonsten wird die Form erst nach Beendigung des Threads akt
          Else
@@ -215,10 +215,10 @@ Module modUpdateWebStart
             Dim objServerDaten As UpdateWebDetail
             ' strKunde is always empty here, and the same cut-off date from CheckAppLizenz is
             ' passed for both date arguments.
-            objServerDaten = objSpeckData.UpdateServerDaten(strKunde, objCheckAppLizenz.datStichdatum, objCheckAppLizenz.datStichdatum, strName, strOrt, strMachineID, strLicenseKey, strRegistrierkey, strFreischaltKey)
+            objServerDaten = objServerObjekt.UpdateServerDaten(strKunde, objCheckAppLizenz.datStichdatum, objCheckAppLizenz.datStichdatum, strName, strOrt, strMachineID, strLicenseKey, strRegistrierkey, strFreischaltKey)
             If bgwCopyThread.CancellationPending Then 'Prüfung auf Abbruch
                strMeldung = Now & " Abbruch" & vbNewLine & frmAktLokalWebUpdate.strCopyTxtLogText
-               objSpeckData.UpdateEnde(strUpdateID, modCryptString.strClientInfoEncrypt("ABBRUCH"), modCryptString.strClientInfoEncrypt(strMeldung))
+               objServerObjekt.UpdateEnde(strUpdateID, modCryptString.strClientInfoEncrypt("ABBRUCH"), modCryptString.strClientInfoEncrypt(strMeldung))
                Exit Function
             End If
             bgwCopyThread.ReportProgress(0) 'Ausgabe in das Textfeld der Form
@@ -234,7 +234,7 @@ Module modUpdateWebStart
                frmAktLokalWebUpdate.intCopyPgbGesamtValue = 5
                frmAktLokalWebUpdate.strCopyPgbDetailText = ""
                frmAktLokalWebUpdate.intCopyPgbDetailValue = 0
-               objSpeckData.UpdateEnde(strUpdateID, modCryptString.strClientInfoEncrypt("NEIN"), modCryptString.strClientInfoEncrypt(strMeldung))
+               objServerObjekt.UpdateEnde(strUpdateID, modCryptString.strClientInfoEncrypt("NEIN"), modCryptString.strClientInfoEncrypt(strMeldung))
                bgwCopyThread.ReportProgress(0) 'Ausgabe in das Textfeld der Form
                System.Windows.Forms.Application.DoEvents() 'Ansonsten wird die Form erst nach Beendigung des Threads akt
             Else
@@ -275,7 +275,7 @@ Module modUpdateWebStart
                   frmAktLokalWebUpdate.intCopyPgbGesamtValue = 5
                   frmAktLokalWebUpdate.strCopyPgbDetailText = ""
                   frmAktLokalWebUpdate.intCopyPgbDetailValue = 0
-                  objSpeckData.UpdateEnde(strUpdateID, modCryptString.strClientInfoEncrypt("JA"), modCryptString.strClientInfoEncrypt(strMeldung))
+                  objServerObjekt.UpdateEnde(strUpdateID, modCryptString.strClientInfoEncrypt("JA"), modCryptString.strClientInfoEncrypt(strMeldung))
                   bgwCopyThread.ReportProgress(0) 'Ausgabe in das Textfeld der Form
                   System.Windows.Forms.Application.DoEvents() 'Ansonsten wird die Form erst nach Beendigung des Threads akt
                Else
@@ -285,7 +285,7 @@ Module modUpdateWebStart
                   frmAktLokalWebUpdate.intCopyPgbGesamtValue = 5
                   frmAktLokalWebUpdate.strCopyPgbDetailText = ""
                   frmAktLokalWebUpdate.intCopyPgbDetailValue = 0
-                  objSpeckData.UpdateEnde(strUpdateID, modCryptString.strClientInfoEncrypt("LEER"), modCryptString.strClientInfoEncrypt(strMeldung))
+                  objServerObjekt.UpdateEnde(strUpdateID, modCryptString.strClientInfoEncrypt("LEER"), modCryptString.strClientInfoEncrypt(strMeldung))
                   bgwCopyThread.ReportProgress(0) 'Ausgabe in das Textfeld der Form
                   System.Windows.Forms.Application.DoEvents() 'Ansonsten wird die Form erst nach Beendigung des Threads akt
                   GetWebdatenPruefbuch.bolNeueDaten = False
@@ -301,7 +301,7 @@ Module modUpdateWebStart
          ' end status. UpdateEnde is then called a second time, with ABBRUCH.
          If bgwCopyThread.CancellationPending Then 'Prüfung auf Abbruch
             strMeldung = Now & " Abbruch" & vbNewLine & frmAktLokalWebUpdate.strCopyTxtLogText
-            objSpeckData.UpdateEnde(strUpdateID, modCryptString.strClientInfoEncrypt("ABBRUCH"), modCryptString.strClientInfoEncrypt(strMeldung))
+            objServerObjekt.UpdateEnde(strUpdateID, modCryptString.strClientInfoEncrypt("ABBRUCH"), modCryptString.strClientInfoEncrypt(strMeldung))
             Exit Function
          End If
 
@@ -313,7 +313,7 @@ Module modUpdateWebStart
          frmAktLokalWebUpdate.strCopyPgbDetailText = ""
          frmAktLokalWebUpdate.intCopyPgbDetailValue = 0
          Try
-            objSpeckData.UpdateEnde(strUpdateID, modCryptString.strClientInfoEncrypt("NEIN"), modCryptString.strClientInfoEncrypt(strMeldung))
+            objServerObjekt.UpdateEnde(strUpdateID, modCryptString.strClientInfoEncrypt("NEIN"), modCryptString.strClientInfoEncrypt(strMeldung))
          Catch
 
          End Try
@@ -326,7 +326,7 @@ Module modUpdateWebStart
       Finally
          ' The Finally block still runs when a branch leaves through Exit Function, so the web
          ' service object is disposed on every path.
-         objSpeckData.Dispose()
+         objServerObjekt.Dispose()
       End Try
 
    End Function
