@@ -48,17 +48,17 @@ Public Class frmProtokollUpdate
     End Sub
 
 
-    Private Sub frmReaderUpdate_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+    Private Sub frmProtokollUpdate_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
     End Sub
 
     Private Sub timStart_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles timStart.Tick
     End Sub
 
-    Private Sub frmReaderUpdate_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
-        ReaderVersionDatenlesen()
+    Private Sub frmProtokollUpdate_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+        DownloadVorbereiten()
     End Sub
 
-    Private Sub frmReaderUpdate_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmProtokollUpdate_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Only requests cancellation. The worker notices it at the next loop check, so a blocked
         ' Read delays the stop.
         If BackgroundWorker1.IsBusy = True Then
@@ -100,7 +100,7 @@ Public Class frmProtokollUpdate
         End If
     End Sub
 
-    Private Sub ReaderVersionDatenlesen()
+    Private Sub DownloadVorbereiten()
         Me.lblNachrichten.Text &= "Mit dem Button [Weiter] wird der Download und die Übernahme der Protokolle gestartet."
 
         Me.butAbbruch.Visible = True

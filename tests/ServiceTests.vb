@@ -82,7 +82,7 @@ Public Class ServiceTests
             frm.aktLizenzPur = New clsLizenzPur("", "", "", "", "")
             Dim h As IntPtr = frm.Handle ' for the worker's Invoke
             Dim tForm As Type = GetType(frmProtokollUpdate)
-            tForm.GetMethod("ReaderVersionDatenlesen", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, Nothing)
+            tForm.GetMethod("DownloadVorbereiten", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, Nothing)
             tForm.GetMethod("butWeiter_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, New Object() {frm, EventArgs.Empty})
             Dim datEnde As Date = Now.AddSeconds(30)
             Do While frm.aktLizenzPur.Status <> "Fehler" AndAlso Now < datEnde
