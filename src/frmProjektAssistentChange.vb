@@ -55,6 +55,7 @@ Public Class frmProjektAssistentChange
     'Variable für Projekt-Daten
     Private strXMLONLVDatenBase64 As String = ""
     Private strONLVNamespaceUri As String = ""
+    Private strXMLONLVDatenBase64Datei As String = ""
     '-----------------------------------------------------------------------
 
     '-----------------------------------------------------------------------
@@ -148,6 +149,7 @@ Public Class frmProjektAssistentChange
             'LGU + LG + POS -> ONLVDatenBase64
             If Not IsDBNull(rowDaten.Item("ONLVDaten")) Then
                 strXMLONLVDatenBase64 = rowDaten.Item("ONLVDaten")
+                strXMLONLVDatenBase64Datei = strXMLONLVDatenBase64
             End If
 
             'IDPruefbuch -> OldIDPruefbuch
@@ -335,6 +337,14 @@ Public Class frmProjektAssistentChange
         Else
             strONLVSchemaBase64 = PruefbuchDetail.ONLVSchemaBase64  'XSD-Daten aus dem zugehörigen Prüfbuch
         End If
+        ' After an earlier choice the validator and data were released, so both are rebuilt from
+        ' the project's stored data.
+        If IsNothing(c_XMLXSDValidieren) Then
+            c_XMLXSDValidieren = New clsXMLXSDValidieren
+            strXMLONLVDatenBase64 = strXMLONLVDatenBase64Datei
+            c_XMLXSDValidieren.MakeXMLDocumentTextFromBase64(strXMLONLVDatenBase64)
+            strONLVNamespaceUri = c_XMLXSDValidieren.XMLNamespaceUri
+        End If
 
         'Schema-Prüfung ausführen
         result = c_XMLXSDValidieren.validateXML(strXMLONLVDatenBase64, strONLVSchemaBase64)
@@ -440,8 +450,8 @@ Public Class frmProjektAssistentChange
 
     End Sub
     ''' <summary>
-    ''' Clears the loaded data and namespace; after this FindPruefbuch must run again before any
-    ''' validation.
+    ''' Clears the loaded data and namespace; MakeDatenComplete rebuilds them from the stored data
+    ''' before the next validation.
     ''' </summary>
     Private Sub ClearVariable()
         strXMLONLVDatenBase64 = ""
@@ -459,7 +469,8 @@ Public Class frmProjektAssistentChange
         ' only a non-empty text starts validation.
         If Not Me.cmbIDPruefbuch.Text = "" Then
             ' MakeDatenComplete works on the validator object and the base64 data left by
-            ' FindPruefbuch and clears both when it ends, whether validation succeeded or not.
+            ' FindPruefbuch and clears both when it ends, whether validation succeeded or not; a
+            ' later choice rebuilds them.
             MakeDatenComplete(Me.cmbIDPruefbuch.Value.ToString)
         End If
     End Sub

@@ -315,6 +315,22 @@ Public Class ProjektTests
     End Sub
 
     <Fact>
+    Public Sub PruefbuchWechselNimmtNachEinerVersionEineAndere()
+        PruefbuchSchreiben("PB3", New DateTime(2026, 1, 1), "5|12|4|A|1|Drehkipp neu")
+        Dim strID As String = ProjektAusAssistent()
+        MakeStart()
+        Using frm As New frmProjektAssistentChange With {.aktSTRIDProjekt = strID}
+            frm.Show()
+            CallPrivate(frm, "frmProjektAssistentChange_Activated", frm, EventArgs.Empty)
+            Dim cmb = DirectCast(Privat(frm, "cmbIDPruefbuch"), Infragistics.Win.UltraWinEditors.UltraComboEditor)
+            cmb.Value = "PB3"
+            cmb.Value = "PB2"
+            frm.butWeiter.PerformClick()
+        End Using
+        Assert.Equal({"05|12|03||Flügel neu geprüft"}, Zeilen(GetProjekt(strID).dtDatenProjekt))
+    End Sub
+
+    <Fact>
     Public Sub PruefbuchWechselBehaeltDasProjektUndErsetztSeineZeilen()
         Dim strID As String = ProjektAusAssistent()
         SqlAusfuehren("UPDATE staProjekte SET Projektkennung = ? WHERE IDProjekt = ?", "Umbenannt", strID)
