@@ -384,64 +384,74 @@ Public Class frmProtokollUpdate
             Dim percent As Long
             Dim downBuffer As Byte()
 
-            Do Until Me.BackgroundWorker1.CancellationPending
-                ' Schleife, bis Download fertig oder Download abgebrochen
+            Try
+                Do Until Me.BackgroundWorker1.CancellationPending
+                    ' Schleife, bis Download fertig oder Download abgebrochen
 
 
-                watch.Start() ' Stopwatch starten
+                    watch.Start() ' Stopwatch starten
 
-                ' Neuer Buffer von 4096 Bytes
-                downBuffer = New [Byte](4095) {}
+                    ' Neuer Buffer von 4096 Bytes
+                    downBuffer = New [Byte](4095) {}
 
 
-                ' grösstmöglichen Teil der Datei downloaden in Buffer, dabei die wirklich
-                ' downgeloadete Anzahl Bytes lenPerStep zurückgeben
-                lenPerStep = myHttpWebResponse.GetResponseStream().Read(downBuffer, 0, 4096)
+                    ' grösstmöglichen Teil der Datei downloaden in Buffer, dabei die wirklich
+                    ' downgeloadete Anzahl Bytes lenPerStep zurückgeben
+                    lenPerStep = myHttpWebResponse.GetResponseStream().Read(downBuffer, 0, 4096)
 
-                ' foldendes wird nur im Debug-Mode angezeigt
-                ' Die Ausgaben können im Ausgabe-Fenster gelesen werden
-                Debug.Print("Buffer is " & lenPerStep & " groß")
+                    ' foldendes wird nur im Debug-Mode angezeigt
+                    ' Die Ausgaben können im Ausgabe-Fenster gelesen werden
+                    Debug.Print("Buffer is " & lenPerStep & " groß")
 
-                'gedownloadete Bytes hochzählen
-                lenDownloaded += lenPerStep
+                    'gedownloadete Bytes hochzählen
+                    lenDownloaded += lenPerStep
 
-                ' Prozentzahl berechnen
-                percent = CLng((lenDownloaded * 100 / lenComplete))
+                    ' Prozentzahl berechnen
+                    percent = CLng((lenDownloaded * 100 / lenComplete))
 
-                ' Änderungen in GUI einspielen
-                Me.Invoke(d2, New Object() {lenComplete, lenDownloaded, percent, dblSpeed})
+                    ' Änderungen in GUI einspielen
+                    Me.Invoke(d2, New Object() {lenComplete, lenDownloaded, percent, dblSpeed})
 
-                ' Read returns 0 only at end of stream. The final progress call above has then
-                ' already reported the full total.
-                If lenPerStep = 0 Then
-                    ' nichts downgeloaded. Ende der Datei
-                    Exit Do
-                Else
-                    ' bisher downgeloadeten Daten in die Datei schreiben
-                    newFile.Write(downBuffer, 0, CType(lenPerStep, Integer))
+                    ' Read returns 0 only at end of stream. The final progress call above has then
+                    ' already reported the full total.
+                    If lenPerStep = 0 Then
+                        ' nichts downgeloaded. Ende der Datei
+                        Exit Do
+                    Else
+                        ' bisher downgeloadeten Daten in die Datei schreiben
+                        newFile.Write(downBuffer, 0, CType(lenPerStep, Integer))
 
-                    ' The stopwatch runs only across reads that returned data. Five reads taking
-                    ' 400 ms give 20480 / 0.4 = 51200 B/s, shown as 50 KB/s.
-                    watch.Stop() ' Stopwatch stoppen
+                        ' The stopwatch runs only across reads that returned data. Five reads taking
+                        ' 400 ms give 20480 / 0.4 = 51200 B/s, shown as 50 KB/s.
+                        watch.Stop() ' Stopwatch stoppen
 
-                    ' counter hochzählen für ungenauste Werte zu Begin vermeiden
-                    countForSpeed += 1
+                        ' counter hochzählen für ungenauste Werte zu Begin vermeiden
+                        countForSpeed += 1
 
-                    ' nur jede 5te Schleife die Geschwindigkeit berechnen
-                    If countForSpeed >= 5 Then
-                        ' Beispiel:
-                        ' in 5 Schleifen werden 4096*5 bytes = 20480 bytes gelesen
-                        ' time = in Millisekunden in den 5 Schleifen verbraucht
-                        ' Speed = 20468 / (time / 1000)    = pro Sekunde gedownloadete Bytes
+                        ' nur jede 5te Schleife die Geschwindigkeit berechnen
+                        If countForSpeed >= 5 Then
+                            ' Beispiel:
+                            ' in 5 Schleifen werden 4096*5 bytes = 20480 bytes gelesen
+                            ' time = in Millisekunden in den 5 Schleifen verbraucht
+                            ' Speed = 20468 / (time / 1000)    = pro Sekunde gedownloadete Bytes
 
-                        dblSpeed = (4096 * 5) / (watch.ElapsedMilliseconds / 1000)
-                        watch.Reset()
-                        ' counter zurücksetzen
-                        countForSpeed = 0
+                            dblSpeed = (4096 * 5) / (watch.ElapsedMilliseconds / 1000)
+                            watch.Reset()
+                            ' counter zurücksetzen
+                            countForSpeed = 0
+                        End If
+
                     End If
-
-                End If
-            Loop
+                Loop
+            Catch
+                ' Lesefehler (Netzwerk, Zeitüberschreitung): Datei verwerfen, Download als
+                ' nicht abgeschlossen melden
+                myHttpWebResponse.Close()
+                newFile.Close()
+                File.Delete(Path.Combine(strLocation, strIDDocu))
+                Me.Invoke(New DownloadCompleteSafe(AddressOf Me.DownloadComplete), New Object() {True})
+                Exit Sub
+            End Try
 
             ' Datei und Stream schließen
             myHttpWebResponse.GetResponseStream().Close()
@@ -460,10 +470,11 @@ Public Class frmProtokollUpdate
                 Dim d3 As New DownloadCompleteSafe(AddressOf Me.DownloadComplete)
                 Me.Invoke(d3, New Object() {True})
                 aktLizenzPur.Status = "Close"
-                Me.Close()
+                Me.Invoke(New MethodInvoker(AddressOf Me.Close))
                 Exit Sub
             End If
 
+            Dim bolFehler As Boolean = False
             If File.Exists(Path.Combine(strLocation, strIDDocu)) = True Then
                 Try
                     ' Both levels are created one at a time. Account rights are set only on
@@ -513,17 +524,19 @@ Public Class frmProtokollUpdate
                     File.Delete(Path.Combine(strLocation, strIDDocu))
 
                 Catch
+                    bolFehler = True
                 End Try
             End If
 
 
             ' Neues Delegate für Function DownloadComplete erzeugen
             Dim d3a As New DownloadCompleteSafe(AddressOf Me.DownloadComplete)
-            ' Sets Status "Update" and closes the form.
-            Me.Invoke(d3a, New Object() {False})
+            ' Sets Status "Update" and closes the form, or "Fehler" after a failed unpack.
+            Me.Invoke(d3a, New Object() {bolFehler})
 
         Else
             ' Der Server lehnt den Download ab: abschliessen und seine Meldung anzeigen
+            myHttpWebResponse.Close()
             Me.Invoke(New DownloadCompleteSafe(AddressOf Me.DownloadComplete), New Object() {True})
             Me.Invoke(New MethodInvoker(Sub() Me.lblNachrichten.Text = strMeldung))
         End If

@@ -495,6 +495,10 @@ Public Class frmPruefbuchUpdate
             End If
 
         Loop
+        Catch
+            ' Lesefehler (Netzwerk, Zeitüberschreitung): Download als nicht abgeschlossen melden
+            Me.Invoke(New DownloadCompleteSafe(AddressOf DownloadComplete), True)
+            Exit Sub
         Finally
             response.Close()
             newFile.Close()
